@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ADRESSRADIO_NUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents Label16 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents RS232_GB As System.Windows.Forms.GroupBox
+    Friend WithEvents WIRE1_GB As System.Windows.Forms.GroupBox
+    Friend WithEvents MD_1WIRE_CHK As System.Windows.Forms.CheckBox
+    Friend WithEvents INTERVAL_THREAD_GB As System.Windows.Forms.GroupBox
+    Friend WithEvents OM_INTERVAL_NUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents MD_INTERVAL_NUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents OFF_PROTOKOL_RB As System.Windows.Forms.RadioButton
+    Friend WithEvents OM_RB_bin As System.Windows.Forms.RadioButton
+    Friend WithEvents MD_RB As System.Windows.Forms.RadioButton
+    Friend WithEvents ToolTip1 As System.Windows.Forms.ToolTip
+    Friend WithEvents tsInterface As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tsProtokolV As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SENSORLEN_ZAVOD_lbl As System.Windows.Forms.Label
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents ID_lbl_ As System.Windows.Forms.Label
+    Friend WithEvents TARIROVKA0 As Tarirovka.UserControl1
+    Friend WithEvents TARIROVKA1 As Tarirovka.UserControl1
+    Friend WithEvents TARIROVKA2 As Tarirovka.UserControl1
+    Friend WithEvents TARIROVKA3 As Tarirovka.UserControl1
+    Friend WithEvents ANALOG_GRB As System.Windows.Forms.GroupBox
+    Friend WithEvents F_GRB As System.Windows.Forms.GroupBox
+    Friend WithEvents F_HIGH_NUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents F_LOW_NUD As System.Windows.Forms.NumericUpDown
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents ANALOG_DAIPAZON1_RB As System.Windows.Forms.RadioButton
+    Friend WithEvents ANALOG_DAIPAZON2_RB As System.Windows.Forms.RadioButton
+    Friend WithEvents RS232_PARAM_GB As System.Windows.Forms.GroupBox
+    Friend WithEvents RS232_Param_lbl As System.Windows.Forms.Label
+    Friend WithEvents btnSetParamRS232 As System.Windows.Forms.Button
+    Friend WithEvents tsGraph As System.Windows.Forms.ToolStripButton
+    Friend WithEvents OM_RB_asc As System.Windows.Forms.RadioButton
+    Friend WithEvents SENSORLEN_nud As System.Windows.Forms.NumericUpDown
+    Friend WithEvents btnDefault As System.Windows.Forms.ToolStripButton
+    Friend WithEvents R_PULL_UP_CH As System.Windows.Forms.CheckBox
+    Friend WithEvents lblInd As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents chTermoCouple As System.Windows.Forms.CheckBox
+    Friend WithEvents tsPCB As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents btnViewAllData As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents lblT As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+End Class
