@@ -694,9 +694,9 @@ Partial Public Class clDevice
         Dim all As New ArrayList  'значения
         Dim cnt As Integer
 
-        ' Attaches the file at BAZA_PATH to a local SQL Server Express user instance under Windows
-        ' authentication.
-        Dim conn As New System.Data.SqlClient.SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", _rw.BAZA_PATH))
+        ' Attaches the file at BAZA_PATH through the CONNECTION_STRING setting (by default a local
+        ' SQL Server Express user instance under Windows authentication).
+        Dim conn As New System.Data.SqlClient.SqlConnection(String.Format(_rw.CONNECTION_STRING, _rw.BAZA_PATH))
         ' Both bounds are exclusive. For begin 10:00 and end 11:00, rows stamped exactly 10:00 or
         ' 11:00 remain.
         Dim SqlComand As New System.Data.SqlClient.SqlCommand("DELETE FROM [VALUES] WHERE (_GOSNUM=@_GOSNUM AND (_DATE>@_DATE1 AND _DATE<@_DATE2))", conn)

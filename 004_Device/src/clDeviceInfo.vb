@@ -1181,6 +1181,77 @@ Public Class clDeviceInfo
         End Try
     End Sub
     ''' <summary>
+    ''' Reads back what SaveConfig wrote; each value read is stored as a change to be written to the
+    ''' device. A key that is absent leaves its setting as it was.
+    ''' </summary>
+    Public Sub LoadConfig(ByVal Path As String)
+        Dim ns As New NumberFormatInfo With {.NumberDecimalSeparator = "."}
+        Dim text As String = IO.File.ReadAllText(Path)
+        Dim value As String
+        Dim ints() As String = {"ID", "ADRESS", "ADRESSRADIO", "REGIMMAIN", "REGIMDOP", "SENSORCOUNT", "SENSORLEN", "DELTAT", "TIZM", "1-WIRE", "OUT INTERFACE", "DIAPPAZON_OUT_DATA", "CENTRONIX_MD", "CENTRONIX_OM", "CENTRONIX_MD_INTERVAL", "CENTRONIX_OM_INTERVAL", "TERMOCOUPLE", "ADRESS OUT DEVICE1", "ADRESS OUT DEVICE2", "ADRESS OUT DEVICE3", "F_OUT_MIN", "F_OUT_MAX", "ANALOG_DIAPAZON", "RS232_BAUDRATE", "RS232_PARITY", "R_PULL_UP"}
+        For Each key As String In ints
+            value = GetValueForKey(key, text)
+            If value Is Nothing Then Continue For
+            Dim v As Long = CLng(value)
+            Select Case key
+                Case "ID" : ID_ZAVOD = v
+                Case "ADRESS" : ADRESS = v
+                Case "ADRESSRADIO" : ADRESSRADIO = v
+                Case "REGIMMAIN" : REGIMMAIN = v
+                Case "REGIMDOP" : REGIMDOP = v
+                Case "SENSORCOUNT" : SENSORCOUNT = v
+                Case "SENSORLEN" : SENSORLEN = v
+                Case "DELTAT" : DELTAT = v
+                Case "TIZM" : TIZM = v
+                Case "1-WIRE" : WIRE1REZISTOR = v
+                Case "OUT INTERFACE" : OUTINTERFACE = v
+                Case "DIAPPAZON_OUT_DATA" : DIAPPAZON_OUT_DATA = v
+                Case "CENTRONIX_MD" : CENTRONIX_MD = v
+                Case "CENTRONIX_OM" : CENTRONIX_OM = v
+                Case "CENTRONIX_MD_INTERVAL" : CENTRONIX_MD_INTERVAL = v
+                Case "CENTRONIX_OM_INTERVAL" : CENTRONIX_OM_INTERVAL = v
+                Case "TERMOCOUPLE" : TERMOCOUPLE = v
+                Case "ADRESS OUT DEVICE1" : ADRESS_OUT_DEVICE(0) = v
+                Case "ADRESS OUT DEVICE2" : ADRESS_OUT_DEVICE(1) = v
+                Case "ADRESS OUT DEVICE3" : ADRESS_OUT_DEVICE(2) = v
+                Case "F_OUT_MIN" : F_OUT_MIN = v
+                Case "F_OUT_MAX" : F_OUT_MAX = v
+                Case "ANALOG_DIAPAZON" : ANALOG_DAIPAZON = v
+                Case "RS232_BAUDRATE" : RS232_BAUDRATE = v
+                Case "RS232_PARITY" : RS232_PARITY = v
+                Case "R_PULL_UP" : R_PULL_UP = v
+            End Select
+        Next
+        ' KOEFTRACK, C_UDEL and K_DIEL were written in the current culture, the arrays with a point.
+        value = GetValueForKey("KOEFTRACK", text)
+        If value IsNot Nothing Then KOEFTRACK = CDbl(value)
+        value = GetValueForKey("C_UDEL", text)
+        If value IsNot Nothing Then C_UDEL = CSng(value)
+        value = GetValueForKey("K_DIEL", text)
+        If value IsNot Nothing Then K_DIEL = CSng(value)
+        For channel As Integer = 0 To 3
+            value = GetValueForKey("KOEF" & channel, text)
+            If value Is Nothing Then Continue For
+            Dim k() As String = value.Split(","c)
+            For idx As Integer = 0 To k.GetUpperBound(0)
+                Dim d As Double = Double.Parse(k(idx), ns)
+                Select Case channel
+                    Case 0 : KOEF0(idx) = d
+                    Case 1 : KOEF1(idx) = d
+                    Case 2 : KOEF2(idx) = d
+                    Case 3 : KOEF3(idx) = d
+                End Select
+            Next
+        Next
+        value = GetValueForKey("CAPACITY", text)
+        If value IsNot Nothing Then
+            Dim c() As String = value.Split(","c)
+            For idx As Integer = 0 To c.GetUpperBound(0)
+                CAPACITY(idx) = Double.Parse(c(idx), ns)
+            Next
+        End If
+    End Sub
+    ''' <summary>
     ''' Returns the text between the first "key=" and the following vbCrLf, or Nothing when "key="
     ''' is absent. The match is a case-sensitive substring search, so a key that is the tail of a
     ''' longer key finds the longer one; for example "RADIO" returns the ADRESSRADIO value. Array
@@ -1289,6 +1360,14 @@ Public Class clDeviceInfo
     Public Enum eRigimDop
         Отключен = 0
         Регистратор
+    End Enum
+    ''' <summary>
+    ''' The values of OUTINTERFACE.
+    ''' </summary>
+    Public Enum eOutInterface
+        RS232 = 0
+        Radio = 1
+        OUT_1WIRE = 2
     End Enum
 #End Region
 

@@ -17,14 +17,14 @@ Public Class frmConfigConvertor
         ' Each device type disables the choices it cannot use; an unknown type leaves only the OK
         ' and Cancel buttons active.
         Select Case device.TypeDevice
-            Case clConvertor.clDeviceConvertor.eDevice.USI3_1WIRE_Convertor
+            Case clConvertor.clDeviceConvertor.eDevice.USB1Wire
                 Me.rbRadio.Enabled = False
                 Me.Label2.Enabled = False
                 Me.nudAdressRadio.Enabled = False
                 Me.lblType.Text = "USB-1 wire"
                 Me.WIRE1_REZISTOR_chk.Enabled = True
 
-            Case clConvertor.clDeviceConvertor.eDevice.USI24_Convertor
+            Case clConvertor.clDeviceConvertor.eDevice.USI24
                 Me.rb1_Wire.Enabled = False
                 Me.rbRS232.Enabled = False
                 Me.lblType.Text = "USI-2.4"

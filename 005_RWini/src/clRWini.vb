@@ -26,6 +26,7 @@ Public Class clRWini
     Private _SMR_PATH As String
     Private _GCF_PATH As String
     Private _BAZA_PATH As String
+    Private _CONNECTION_STRING As String
 
     Private _FIND_NOT_FF As String
     Private _LIM_VALUES As String
@@ -85,6 +86,7 @@ Public Class clRWini
         _SMR_PATH = Load("SMR_PATH", folder & "\")
         _GCF_PATH = Load("GCF_PATH", folder & "\")
         _BAZA_PATH = Load("BAZA_PATH", folder & "\registrator.mdf")
+        _CONNECTION_STRING = Load("CONNECTION_STRING", "Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True")
         _FIND_NOT_FF = Load("FIND_NOT_FF", "False")
         _LIM_VALUES = Load("LIM_VALUES", "False")
         _CONNECT_TO_START = Load("CONNECT_TO_START", "False")
@@ -293,6 +295,18 @@ Public Class clRWini
         End Get
         Set(ByVal value As String)
             Store(_BAZA_PATH, "BAZA_PATH", value)
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' The database connection string; {0} stands for BAZA_PATH.
+    ''' </summary>
+    Public Property CONNECTION_STRING As String
+        Get
+            CONNECTION_STRING = _CONNECTION_STRING
+        End Get
+        Set(ByVal value As String)
+            Store(_CONNECTION_STRING, "CONNECTION_STRING", value)
         End Set
     End Property
 

@@ -1,0 +1,78 @@
+Imports System.Threading
+Imports System.Windows.Forms
+
+''' <summary>
+''' Runs a form on a UI thread of its own, as the program's message loop would, for the tests
+''' that drive the parts through their forms.
+''' </summary>
+Public Class UiHost
+    Implements IDisposable
+
+    Public ReadOnly Form As Form
+    Private ReadOnly ui As Thread
+
+    Public Sub New(ByVal create As Func(Of Form))
+        Dim shown As New ManualResetEventSlim()
+        Dim made As Form = Nothing
+        ui = New Thread(Sub()
+                            made = create()
+                            AddHandler made.Shown, Sub() shown.Set()
+                            Application.Run(made)
+                        End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        Assert.True(shown.Wait(30000), "the form did not show")
+        Form = made
+    End Sub
+
+    Public Sub Invoke(ByVal action As Action)
+        Form.Invoke(action)
+    End Sub
+
+    Public Function Invoke(Of T)(ByVal f As Func(Of T)) As T
+        Return CType(Form.Invoke(f), T)
+    End Function
+
+    ''' <summary>
+    ''' Waits until cond holds, checking it on the UI thread.
+    ''' </summary>
+    Public Sub WaitFor(ByVal cond As Func(Of Boolean), Optional ByVal seconds As Integer = 60, Optional ByVal what As String = "")
+        Dim until As DateTime = Now.AddSeconds(seconds)
+        While Not Invoke(cond)
+            If Now > until Then Throw New TimeoutException("waited for " & what)
+            Thread.Sleep(50)
+        End While
+    End Sub
+
+    ''' <summary>
+    ''' Waits for a shown form of type T other than the host's (with the caption title, if given) and
+    ''' lets act answer it on the UI thread.
+    ''' </summary>
+    Public Sub AnswerDialog(Of T As Form)(ByVal act As Action(Of T), Optional ByVal title As String = Nothing, Optional ByVal seconds As Integer = 60)
+        Dim found As T = Nothing
+        WaitFor(Function()
+                    found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f IsNot Form AndAlso f.Visible AndAlso (title Is Nothing OrElse f.Text = title))
+                    Return found IsNot Nothing
+                End Function, seconds, If(title, GetType(T).Name))
+        Invoke(Sub() act(found))
+    End Sub
+
+    ''' <summary>
+    ''' Answers Mono's file dialog with the caption title: the file name typed, then its OK button.
+    ''' </summary>
+    Public Sub AnswerFileDialog(ByVal title As String, ByVal file As String, ByVal button As String)
+        AnswerDialog(Of Form)(Sub(f)
+                                  f.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = file
+                                  f.Controls.OfType(Of Button)().First(Function(b) b.Text = button).PerformClick()
+                              End Sub, title)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Invoke(Sub() Form.Close())
+        Catch ex As Exception
+        End Try
+        ui.Join(10000)
+    End Sub
+End Class
