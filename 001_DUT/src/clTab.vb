@@ -180,5 +180,7 @@ Public Class clTab
         InitializeComponent()
         ' Double buffering reduces flicker while the owner-drawn headers repaint.
         DoubleBuffered = True
+        ' Mono's TabPage.ImageKey looks its key up in the control's ImageList, which must exist.
+        ImageList = New ImageList()
     End Sub
 End Class

@@ -10,7 +10,7 @@ Partial Public Class frmMain
 
 #Region " Properties "
 
-    Private WithEvents device As clDevice
+    Friend WithEvents device As clDevice
 
 
 #End Region
@@ -103,6 +103,7 @@ Partial Public Class frmMain
         Timer1.Enabled = True
         chkFindFF.Checked = rw.FIND_NOT_FF
         device = New clDevice(Me, rw)
+        dev = device
 
         ' The device takes the inverse of the checkbox.
         device.SetFindFF = Not chkFindFF.Checked
@@ -122,14 +123,14 @@ Partial Public Class frmMain
 
         If rw.CONNECT_TO_START Then
 
-            device.RUN(clDevice.eCMD.FindDevice, Nothing)
+            device.RUN(clDevice.eCMD.DetectDevice, Nothing)
             lblDevice.Text = "Поиск...."
         Else
 
-            device.RUN(clDevice.eCMD.NotFindDevice, Nothing)
+            device.RUN(clDevice.eCMD.nop, Nothing)
             ' Without auto-connect, the FindDevice finish path is run with Cancel. The UI then
             ' shows "not connected" and the panels are enabled.
-            device_Finish(clDevice.eCMD.FindDevice, DialogResult.Cancel)
+            device_Finish(clDevice.eCMD.DetectDevice, DialogResult.Cancel)
 
         End If
 
@@ -201,7 +202,7 @@ Partial Public Class frmMain
     Private Sub device_Finish(ByVal CMD As clDevice.eCMD, _
     ByVal Rezult As System.Windows.Forms.DialogResult) Handles device.EventFinish
         Select Case CMD
-            Case clDevice.eCMD.FindDevice '===================================================================================================
+            Case clDevice.eCMD.DetectDevice '===================================================================================================
 
                 tsInterface.Text = device.GetInterfaceString
 
@@ -217,7 +218,7 @@ Partial Public Class frmMain
 
 
                     VisblePanel(False)
-                    device.RUN(clDevice.eCMD.ReadDevice, Nothing)
+                    device.RUN(clDevice.eCMD.ReadAll, Nothing)
 
                     lblT.Text = "---"
                     lblSumCap_ue.Text = "---"
@@ -229,13 +230,13 @@ Partial Public Class frmMain
 
                 End If
 
-            Case clDevice.eCMD.ReadDevice '===================================================================================================
+            Case clDevice.eCMD.ReadAll '===================================================================================================
 
                 ' Auto-measurement starts the stream here and disables the stream and connect
                 ' buttons. The ThreadValues finish enables them again.
                 If rw.AUTOIZMER And (Not device.ThreadValuesStatus) Then
 
-                    device.RUN(clDevice.eCMD.ThreadValues, Nothing)
+                    device.RUN(clDevice.eCMD.ThreadValuesOnOff, Nothing)
                     btnStream2.Enabled = False
                     btnStream.Enabled = False
                     btnConnectUSB.Enabled = False
@@ -273,7 +274,7 @@ Partial Public Class frmMain
                 device.DeviceDevice.Reset(False)
                 device.DeviceDevice.ResetKoef(False)
 
-            Case clDevice.eCMD.VerifyDevice '===================================================================================================
+            Case clDevice.eCMD.VerifyAll '===================================================================================================
 
                 VisblePanel(True)
 
@@ -283,8 +284,8 @@ Partial Public Class frmMain
                 verifyForm.Dispose()
                 verifyForm = Nothing
 
-            Case clDevice.eCMD.WriteDevice, _
-                 clDevice.eCMD.CalibrReg '===================================================================================================
+            Case clDevice.eCMD.WriteAll, _
+                 clDevice.eCMD.WriteDefault '===================================================================================================
                 FillUI(False)
 
                 VisblePanel(True)
@@ -294,21 +295,21 @@ Partial Public Class frmMain
                 lblDevice.Text = device.DeviceProgram.GetName & " (адрес - " & device.DeviceProgram.ADRESS & ")"
 
 
-            Case clDevice.eCMD.StopRun '===================================================================================================
+            Case clDevice.eCMD.WriteDateTime '===================================================================================================
 
                 VisblePanel(True)
 
 
-            Case clDevice.eCMD.zero '===================================================================================================
+            Case clDevice.eCMD.ClearEE '===================================================================================================
 
                 VisblePanel(True)
 
 
-            Case clDevice.eCMD.TrackKalibrovka '===================================================================================================
+            Case clDevice.eCMD.TrackKoef '===================================================================================================
 
                 VisblePanel(True)
 
-            Case clDevice.eCMD.KalibrovkaConstants '===================================================================================================
+            Case clDevice.eCMD.Simple '===================================================================================================
 
                 VisblePanel(True)
 
@@ -325,13 +326,13 @@ Partial Public Class frmMain
                     lblFinish.Text = "Возникли ошибки при записи параметров!"
                 End If
 
-            Case clDevice.eCMD.AdditionalTune '==========================================================================================================
+            Case clDevice.eCMD.WriteKoefOnly '==========================================================================================================
                 VisblePanel(True)
 
                 ' InitPanel is skipped when the device type is 0.
                 If device.DeviceProgram.GetTypeDevice <> 0 Then InitPanel(True)
 
-            Case clDevice.eCMD.ThreadValues '}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}
+            Case clDevice.eCMD.ThreadValuesOnOff '}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}
                 lblT.Text = "---"
                 lblSumCap_ue.Text = "---"
                 lblSymCap_l.Text = "---"
@@ -382,17 +383,17 @@ Partial Public Class frmMain
                 btnVerify.Enabled = True
                 btnConnectUSB.Enabled = True
 
-            Case clDevice.eCMD.UnloadDevice
+            Case clDevice.eCMD.ReadEEtoFile
                 VisblePanel(True)
 
-            Case clDevice.eCMD.SetAdress
+            Case clDevice.eCMD.SetNewAdress
 
                 VisblePanel(True)
 
                 lblDevice.Text = device.DeviceProgram.GetName & " (адрес - " & device.DeviceProgram.ADRESS & ")"
 
 
-            Case clDevice.eCMD.formatting
+            Case clDevice.eCMD.SetRS232Options
 
                 ' The baud rate and parity codes index the lookup arrays; data bits and stop bits
                 ' are shown fixed. Example: 9600,N,8,1.
@@ -440,7 +441,7 @@ Partial Public Class frmMain
 
         VisblePanel(False)
 
-        device.RUN(clDevice.eCMD.FindDevice, Nothing)
+        device.RUN(clDevice.eCMD.DetectDevice, Nothing)
 
     End Sub
 #End Region
@@ -553,9 +554,9 @@ Partial Public Class frmMain
     Private Sub InitPanel(Optional ByVal fill_datchik As Boolean = True)
 
         'ПОказаниям
-        If (IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.INTERFACE_OF) > -1, True, False) Or _
-            IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.INTERFACE_1WIRE) > -1, True, False) Or _
-            IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RS232_2) > -1, True, False)) = True Then
+        If (IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RS232) > -1, True, False) Or _
+            IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Wire1) > -1, True, False) Or _
+            IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RS485) > -1, True, False)) = True Then
             PANEL_MAIN.Enabled = True
         Else
             PANEL_MAIN.Enabled = False
@@ -565,12 +566,12 @@ Partial Public Class frmMain
 
         TARIROVKA_RB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetMainRegims, eRegimMain.ТАРИРОВКА) > -1, True, False)
         SUMMATOR_RB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetMainRegims, eRegimMain.СУММАТОР) > -1, True, False)
-        REGISTRATOR_CHK.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRigimDop.РЕГИСТРАТОР_ДУТ) > -1, True, False)
+        REGISTRATOR_CHK.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRigimDop.Регистратор) > -1, True, False)
 
-        ADRESSRADIO_NUD.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RADIO) > -1, True, False)
+        ADRESSRADIO_NUD.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Радиотрансивер) > -1, True, False)
         '__________определяем что можем подключать подтяжку у импульсного________________
         If device.GetProtocolVersion > 6 Then
-            R_PULL_UP_CH.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.CLEAR_RS485) > -1, True, False)
+            R_PULL_UP_CH.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Частотный_Выход) > -1, True, False)
         Else
             R_PULL_UP_CH.Enabled = False
         End If
@@ -589,10 +590,10 @@ Partial Public Class frmMain
 
         End If
 
-        WIRE1_GB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RS232_2) > -1, True, False) '_____________подключение проволоки_____________
+        WIRE1_GB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RS485) > -1, True, False) '_____________подключение проволоки_____________
         WIRE1_REZISTOR_chk.Enabled = WIRE1_GB.Enabled
         '___________настройка интерфейса________________
-        If Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.INTERFACE_OF) > -1 Or Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.INTERFACE_1WIRE) > -1 Then
+        If Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RS232) > -1 Or Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Wire1) > -1 Then
 
             RS232_GB.Enabled = True
         Else
@@ -605,15 +606,15 @@ Partial Public Class frmMain
 
         ' These groups need protocol 2 or later. Otherwise both are disabled.
         If device.GetProtocolVersion > 1 Then
-            F_GRB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.CLEAR_RS485) > -1, True, False)
+            F_GRB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Частотный_Выход) > -1, True, False)
 
             '___________настройка ДАЙАПОЗНОВ показания аналоговых выходов________________
-            If IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.ANALOG_OUT2) > -1, True, False) Then
+            If IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Аналоговый_Выход_Управляемый) > -1, True, False) Then
                 ANALOG_GRB.Enabled = True
                 ANALOG_DAIPAZON1_RB.Enabled = True
 
 
-            ElseIf IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.ANALOG_OUT) > -1, True, False) Then
+            ElseIf IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Аналоговый_Выход_Не_Управляемый) > -1, True, False) Then
                 ANALOG_GRB.Enabled = True
                 ANALOG_DAIPAZON1_RB.Enabled = True
                 ANALOG_DAIPAZON2_RB.Enabled = False
@@ -627,7 +628,7 @@ Partial Public Class frmMain
 
             '____________________________Параметры интерфейса_______________________________
             If device.GetProtocolVersion > 2 Then
-                If IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.INTERFACE_OF) > -1, True, False) Or IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.INTERFACE_1WIRE) > -1, True, False) Then
+                If IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.RS232) > -1, True, False) Or IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Wire1) > -1, True, False) Then
                     RS232_PARAM_GB.Enabled = True
 
                 Else
@@ -661,7 +662,7 @@ Partial Public Class frmMain
 
         '___________настройка интерфейса дополнительной связи________________
         ' вкладка сумматор 
-        INTERFACE_1WIRE_rb.Enabled = Not IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRigimDop.РЕГИСТРАТОР_ДУТ) > -1, True, False)
+        INTERFACE_1WIRE_rb.Enabled = Not IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRigimDop.Регистратор) > -1, True, False)
 
         ' PCB revisions 8 to 11 disable the resistor option even when RS232_2 enabled it above, so
         ' this must stay after that line.

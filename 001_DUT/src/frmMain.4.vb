@@ -116,26 +116,26 @@ Partial Public Class frmMain
 
     Try
       Dim Str As String
-      If -1 < Array.IndexOf(device.DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.RegimTarirovka_4_20) Then
+      If -1 < Array.IndexOf(device.DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.ДУТ) Then
         SetPageExistAndEnable(tpMain)
         SetPageExistAndEnable(tpCalibrovka)
       Else
         SetPageNotExist(tpMain)
         SetPageNotExist(tpCalibrovka)
       End If
-      If -1 < Array.IndexOf(device.DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.RegimTarirovka_Un) Then
+      If -1 < Array.IndexOf(device.DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Тарировка) Then
         SetPageExistAndEnable(tpTarirovka)
       Else
         SetPageNotExist(tpTarirovka)
       End If
 
-      If -1 < Array.IndexOf(device.DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Summator) Then
+      If -1 < Array.IndexOf(device.DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Сумматор) Then
         SetPageExistAndEnable(tpSummator)
       Else
         SetPageNotExist(tpSummator)
       End If
 
-      If -1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Registrator) Then
+      If -1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор) Then
         SetPageExistAndEnable(tpRegistrator)
       Else
         SetPageNotExist(tpRegistrator)
@@ -226,12 +226,12 @@ Partial Public Class frmMain
 
         ' Case Else also covers RegimTarirovka_4_20, which is the mode NONE_RB writes.
         Select Case .REGIMMAIN
-          Case clDeviceInfo.eRegimMain.Summator
+          Case clDeviceInfo.eRegimMain.Сумматор
             SUMMATOR_RB.Checked = True
             lblRPInfo.Text = txtSummator
             SetFonStyleEnable(tpTarirovka)
             SetFonStyleEnable(tpSummator)
-          Case clDeviceInfo.eRegimMain.RegimTarirovka_Un
+          Case clDeviceInfo.eRegimMain.Тарировка
             TARIROVKA_RB.Checked = True
             lblRPInfo.Text = txtTaririvka
             SetFonStyleEnable(tpTarirovka)
@@ -285,7 +285,7 @@ Partial Public Class frmMain
       End With
 
       ' The RS485 button is available only when the device lists the Interface_RS232 function.
-      INTERFACE_RS485_rb.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetFunction, clDeviceInfo.eFunction.Interface_RS232), True, False)
+      INTERFACE_RS485_rb.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetFunction, clDeviceInfo.eFunction.RS232), True, False)
 
       ' 1023 selects item 0 and any other value selects item 1. The change handler parses the item
       ' text with CInt, so the combo items must be numeric text.
@@ -357,8 +357,8 @@ Partial Public Class frmMain
       If device.GetProtocolVersion > 2 Then
         ' Nothing assigned to a Boolean is False.
         Dim taskCom As Boolean = Nothing
-        taskCom = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetFunction, clDeviceInfo.eFunction.Interface_RS232), True, False) Or _
-                IIf(-1 < Array.IndexOf(device.DeviceProgram.GetFunction, clDeviceInfo.eFunction.Interface_RADIO), True, False)
+        taskCom = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetFunction, clDeviceInfo.eFunction.RS232), True, False) Or _
+                IIf(-1 < Array.IndexOf(device.DeviceProgram.GetFunction, clDeviceInfo.eFunction.Радиотрансивер), True, False)
         If taskCom = True Then
           ' The device baud and parity codes index abaudrates and aparity. A code outside those
           ' arrays throws and ends the fill here. The label reads "baud,parity,8,1".
@@ -435,7 +435,7 @@ Partial Public Class frmMain
   Private Sub btnClearEE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClearEE.Click
     ' Every device command hides the panel first, while the command runs.
     VisblePanel(False)
-    device.RUN(clDevice.eCMD.CLearEEPROM, Nothing)
+    device.RUN(clDevice.eCMD.ClearEE, Nothing)
   End Sub
 
   Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
@@ -488,17 +488,17 @@ Partial Public Class frmMain
 
   Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
     VisblePanel(False)
-    device.RUN(clDevice.eCMD.SeqRecord, Nothing)
+    device.RUN(clDevice.eCMD.WriteAll, Nothing)
   End Sub
 
   Private Sub btnSetTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetTime.Click
     VisblePanel(False)
-    device.RUN(clDevice.eCMD.SetTime, Nothing)
+    device.RUN(clDevice.eCMD.WriteDateTime, Nothing)
   End Sub
 
   Private Sub btnTrackKalibrovka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTrackKalibrovka.Click
     VisblePanel(False)
-    device.RUN(clDevice.eCMD.StartTracking, Nothing)
+    device.RUN(clDevice.eCMD.TrackKoef, Nothing)
 
   End Sub
 #End Region
@@ -510,7 +510,7 @@ Partial Public Class frmMain
   Private Sub btnReadData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadData.Click
     VisblePanel(False)
     ' -1 as the argument reads data without choosing a vehicle.
-    device.RUN(clDevice.eCMD.SeqRead, CLng(-1))
+    device.RUN(clDevice.eCMD.ReadEEtoFile, CLng(-1))
   End Sub
 
   Private Sub btnReadDataToBaza_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadDataToBaza.Click
@@ -518,7 +518,7 @@ Partial Public Class frmMain
     If fOptSave.ShowDialog() = Windows.Forms.DialogResult.OK Then
       VisblePanel(False)
       ' The vehicle key comes from the combo Tag. CLng of an empty Tag gives 0, not -1.
-      device.RUN(clDevice.eCMD.SeqRead, CLng(fOptSave.cmbGosNum.Tag))
+      device.RUN(clDevice.eCMD.ReadEEtoFile, CLng(fOptSave.cmbGosNum.Tag))
     End If
     ' The dialog is disposed whether or not the user confirmed.
     fOptSave.Dispose()
@@ -537,7 +537,7 @@ Partial Public Class frmMain
     Dim Obj As RadioButton = sender
     If Obj.Checked = True Then
       ' The "none" choice is stored as RegimTarirovka_4_20, not as a separate value.
-      device.DeviceProgram.REGIMMAIN(True) = clDeviceInfo.eRegimMain.RegimTarirovka_4_20
+      device.DeviceProgram.REGIMMAIN(True) = clDeviceInfo.eRegimMain.ДУТ
       REGISTRATOR_CHK.Enabled = False
       PANEL_REGISTRATOR.Enabled = False
       PANEL_TARIROVKA.Enabled = False
@@ -586,12 +586,12 @@ Partial Public Class frmMain
   Private Sub SUMMATOR_RB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles SUMMATOR_RB.Click
     Dim Obj As RadioButton = sender
     If Obj.Checked = True Then
-      device.DeviceProgram.REGIMMAIN(True) = clDeviceInfo.eRegimMain.Summator
+      device.DeviceProgram.REGIMMAIN(True) = clDeviceInfo.eRegimMain.Сумматор
       PANEL_SUMMATOR.Enabled = True
       PANEL_TARIROVKA.Enabled = True
       ' The recorder checkbox is enabled only when the device lists the recorder extra mode. The
       ' panel follows the checkbox state, not its Enabled state.
-      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Registrator), True, False)
+      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
       PANEL_REGISTRATOR.Enabled = REGISTRATOR_CHK.Checked
       lblRPInfo.Text = txtSummator
       If PANEL_REGISTRATOR.Enabled = True Then
@@ -609,10 +609,10 @@ Partial Public Class frmMain
     If Obj.Checked = True Then
       SetFonStyleEnable(tpTarirovka)
       SetFonStyleDisable(tpSummator)
-      device.DeviceProgram.REGIMMAIN(True) = clDeviceInfo.eRegimMain.RegimTarirovka_Un
+      device.DeviceProgram.REGIMMAIN(True) = clDeviceInfo.eRegimMain.Тарировка
       PANEL_TARIROVKA.Enabled = True
       PANEL_SUMMATOR.Enabled = False
-      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Registrator), True, False)
+      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
       PANEL_REGISTRATOR.Enabled = REGISTRATOR_CHK.Checked
       lblRPInfo.Text = txtTaririvka
       If PANEL_REGISTRATOR.Enabled = True Then
@@ -625,10 +625,10 @@ Partial Public Class frmMain
 
   Private Sub REGISTRATOR_CHK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles REGISTRATOR_CHK.Click
     If REGISTRATOR_CHK.Checked Then
-      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRigimDop.Registrator
+      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRigimDop.Регистратор
       lblRPInfo.Text = txtRegistrator
     Else
-      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRigimDop.None
+      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRigimDop.Отключен
     End If
     PANEL_REGISTRATOR.Enabled = REGISTRATOR_CHK.Checked
     If PANEL_REGISTRATOR.Enabled = True Then
@@ -781,7 +781,7 @@ Partial Public Class frmMain
     Select Case cmd
       Case eCmd_kalibrovka.none
 
-      Case eCmd_kalibrovka.sensorlen
+      Case eCmd_kalibrovka.set_l
         device.DeviceProgram.SENSORLEN(False) = Convert.ToInt32(nud1.Value)
         ' The box is reloaded from the device value rather than from nud1, so it shows what the
         ' device side actually holds.
@@ -792,7 +792,7 @@ Partial Public Class frmMain
         ' x86.
         data = BitConverter.GetBytes(Convert.ToInt16(device.DeviceProgram.SENSORLEN(True)))
 
-      Case eCmd_kalibrovka.empty
+      Case eCmd_kalibrovka.cur_tmin
         cmdCode = 5
         data = New Byte(0) {}
         data(0) = 0
@@ -800,12 +800,12 @@ Partial Public Class frmMain
           data(0) = 1
         End If
 
-      Case eCmd_kalibrovka.full
+      Case eCmd_kalibrovka.cur_tmax
         cmdCode = 7
         data = New Byte(0) {}
         data(0) = 0
 
-      Case eCmd_kalibrovka.length
+      Case eCmd_kalibrovka.set_tmin
         cmdCode = 9
         ' The payload is 5 bytes: a flag byte from chk1, then nud1 as Int32. For example, checked
         ' with 1000 gives {1, &HE8, &H03, 0, 0} on x86.
@@ -816,7 +816,7 @@ Partial Public Class frmMain
         End If
         Array.Copy(BitConverter.GetBytes(Convert.ToInt32(nud1.Value)), 0, data, 1, 4)
 
-      Case eCmd_kalibrovka.koef
+      Case eCmd_kalibrovka.set_tmax
         cmdCode = 11
         ' Convert.ToInt32 on a Decimal rounds half to even, so a fractional nud1 such as 2.5 is
         ' sent as 2.
@@ -828,7 +828,7 @@ Partial Public Class frmMain
     ' The command must be set before RUN(SendCommand), which sends whatever was last set.
     device.SetCommand(cmdCode, data)
     VisblePanel(False)
-    device.RUN(clDevice.eCMD.SendCommand, Nothing)
+    device.RUN(clDevice.eCMD.Simple, Nothing)
     Return result
   End Function
 

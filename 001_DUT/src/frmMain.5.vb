@@ -350,14 +350,14 @@ Partial Public Class frmMain
             lblT.Text = .TEMP(0, True)
             ' In Pure or Side mode, the raw level of sensor 0 is shown instead of a scaled sum,
             ' and the litres label is not updated.
-            If (dev.DeviceDevice.REGIMMAIN(True) = Device.clDeviceInfo.eRegimMain.Pure) Or (dev.DeviceDevice.REGIMMAIN(True) = Device.clDeviceInfo.eRegimMain.Side) Then
+            If (dev.DeviceDevice.REGIMMAIN(True) = Global.Device.clDeviceInfo.eRegimMain.Отключен) Or (dev.DeviceDevice.REGIMMAIN(True) = Global.Device.clDeviceInfo.eRegimMain.ДУТ) Then
                 lblSumCap_ue.Text = .LEVEL(0, True)
             Else
                 lblSymCap_l.Text = sum_symbol
 
                 ' If neither Summator nor Registrator is among the main modes, the label is left
                 ' with its previous text.
-                If (IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Device.clDeviceInfo.eRegimMain.Summator) > -1, True, False) Or IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Device.clDeviceInfo.eRegimMain.Registrator) > -1, True, False)) = True Then
+                If (IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Global.Device.clDeviceInfo.eRegimMain.Сумматор) > -1, True, False) Or IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Global.Device.clDeviceInfo.eRegimMain.Тарировка) > -1, True, False)) = True Then
                     If sum > 0 Then
                         ' Converts summed litres to the output scale. Example: capacities 100 +
                         ' 200 = 300 l, current 150 l and range 4095 give 150 * 4095 / 300 =
@@ -409,7 +409,7 @@ Partial Public Class frmMain
 
                         .FULLALL.Text = sum_symbol
 
-                        If (IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Device.clDeviceInfo.eRegimMain.Summator) > -1, True, False) Or IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Device.clDeviceInfo.eRegimMain.Registrator) > -1, True, False)) = True Then
+                        If (IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Global.Device.clDeviceInfo.eRegimMain.Сумматор) > -1, True, False) Or IIf(Array.IndexOf(dev.DeviceProgram.GetMainRegims, Global.Device.clDeviceInfo.eRegimMain.Тарировка) > -1, True, False)) = True Then
                             If sum > 0 Then
                                 .FULLALL_ye.Text = Math.Round(sum_symbol * dev.DeviceDevice.DIAPPAZON_OUT_DATA(True) / sum, 0)
                             Else

@@ -276,7 +276,7 @@ Partial Public Class frmMain
             device.DeviceProgram.ADRESS(False) = Convert.ToByte(F.ADRESS.Value)
             ADRESS_NUD.Value = device.DeviceProgram.ADRESS(True)
             VisblePanel(False)
-            device.RUN(Device.clDevice.eCMD.SetRegAdress, Nothing)
+            device.RUN(Global.Device.clDevice.eCMD.SetNewAdress, Nothing)
         End If
         F.Dispose()
         F = Nothing
@@ -287,7 +287,7 @@ Partial Public Class frmMain
         ' A slave lists only itself. Otherwise item n (n ≥ 1) is extra sensor n-1, matching the
         ' index passed to ADRESS_OUT_DEVICE.
         Select Case device.DeviceProgram.REGIMMAIN(True)
-            Case Device.clDeviceInfo.eRegimMain.SLAVE
+            Case Global.Device.clDeviceInfo.eRegimMain.ДУТ
                 tsDatchks.Items.Add("ДУТ0 (адрес " & device.DeviceProgram.ADRESS(True) & ")")
             Case Else
                 tsDatchks.Items.Add("ДУТ0 ведущий (адрес " & device.DeviceProgram.ADRESS(True) & ")")
@@ -371,7 +371,7 @@ Partial Public Class frmMain
             TARIROVKA0.CalculateTrendAndKoef(1)
             VisblePanel(False)
             ' The argument is the sensor index and must match the TARIROVKA control, 0 to 3.
-            device.RUN(Device.clDevice.eCMD.WR_KOEFF, 0)
+            device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 0)
         Else
             Return
         End If
@@ -386,7 +386,7 @@ Partial Public Class frmMain
         If MessageBox.Show("Вы уверены что хотите записать коэффициенты для текущего датчика ?", "ДУТ Конфигуратор", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             TARIROVKA1.CalculateTrendAndKoef(1)
             VisblePanel(False)
-            device.RUN(Device.clDevice.eCMD.WR_KOEFF, 1)
+            device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 1)
         Else
             Return
         End If
@@ -400,7 +400,7 @@ Partial Public Class frmMain
         If MessageBox.Show("Вы уверены что хотите записать коэффициенты для текущего датчика ?", "ДУТ Конфигуратор", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             TARIROVKA2.CalculateTrendAndKoef(1)
             VisblePanel(False)
-            device.RUN(Device.clDevice.eCMD.WR_KOEFF, 2)
+            device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 2)
         Else
             Return
         End If
@@ -414,7 +414,7 @@ Partial Public Class frmMain
         If MessageBox.Show("Вы уверены что хотите записать коэффициенты для текущего датчика ?", "ДУТ Конфигуратор", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             TARIROVKA3.CalculateTrendAndKoef(1)
             VisblePanel(False)
-            device.RUN(Device.clDevice.eCMD.WR_KOEFF, 3)
+            device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 3)
         Else
             Return
         End If
@@ -481,7 +481,7 @@ Partial Public Class frmMain
                 device.DeviceProgram.RS232_BAUDRATE(False) = F.BaudRate.SelectedIndex
                 device.DeviceProgram.RS232_PARITY(False) = F.Parity.SelectedIndex
                 VisblePanel(False)
-                device.RUN(Device.clDevice.eCMD.RS232SetParam, Nothing)
+                device.RUN(Global.Device.clDevice.eCMD.SetRS232Options, Nothing)
             End If
         End If
         F.Dispose()
@@ -533,7 +533,7 @@ Partial Public Class frmMain
             FillUI(False)
             If MessageBox.Show("Записать заводские настройки в устройство?" & vbNewLine & "ВНИМАНИЕ!!!" & vbNewLine & "При записи параметров заводских настроек все текушие параметры устройства будут перезаписаны и обнулены коэффициенты тарирования!", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 VisblePanel(False)
-                device.RUN(Device.clDevice.eCMD.SetDefault, True)
+                device.RUN(Global.Device.clDevice.eCMD.WriteDefault, True)
             End If
         End If
     End Sub
