@@ -8,8 +8,8 @@ Public Class frmOptionSave
         InitializeComponent()
         RW = _rw
         ta = New DataSet1TableAdapters.GOSNUMTableAdapter
-        ' The database file at RW.BAZA_PATH is attached to a local SQL Express user instance.
-        ta.Connection.ConnectionString = String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", RW.BAZA_PATH)
+        ' The database file at RW.BAZA_PATH is attached through the CONNECTION_STRING setting.
+        ta.Connection.ConnectionString = String.Format(RW.CONNECTION_STRING, RW.BAZA_PATH)
         ta.Adapter.SelectCommand = New System.Data.SqlClient.SqlCommand("SELECT ID, [_GOSNUM] FROM GOSNUM")
         ta.Fill(RegistratorDataSet.GOSNUM)
         ' Tag follows the ID of the selected registration number.

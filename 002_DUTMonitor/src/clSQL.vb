@@ -10,23 +10,25 @@ Public Class clSQL
     Public GOSNUM As DataSet1.GOSNUMDataTable
     Public ta_gosnum As DataSet1TableAdapters.GOSNUMTableAdapter
     Private _bazapath As String
+    Private _connection As String
     ''' <summary>
-    ''' BazaPath becomes AttachDbFilename in every connection string, and each query method opens
-    ''' and closes its own connection.
+    ''' BazaPath becomes AttachDbFilename ({0}) in every connection string made from
+    ''' ConnectionString, and each query method opens and closes its own connection.
     ''' </summary>
-    Public Sub New(ByVal BazaPath As String)
+    Public Sub New(ByVal BazaPath As String, Optional ByVal ConnectionString As String = "Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True")
         _bazapath = BazaPath
+        _connection = ConnectionString
         ta_values = New SqlDataAdapter
         ' Begin and end are exclusive here, as in DelValues. A reading stamped exactly at either
         ' bound is not loaded.
-        ta_values.SelectCommand = New SqlCommand("SELECT ID, _GOSNUM, _DATE, _TEMP, _LEVEL, _DIST, _STATUS FROM [VALUES] WHERE (_GOSNUM=@_GOSNUM AND (_DATE>@_DATE1 AND _DATE<@_DATE2)) ORDER BY _DATE ASC;", New SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", BazaPath)))
+        ta_values.SelectCommand = New SqlCommand("SELECT ID, _GOSNUM, _DATE, _TEMP, _LEVEL, _DIST, _STATUS FROM [VALUES] WHERE (_GOSNUM=@_GOSNUM AND (_DATE>@_DATE1 AND _DATE<@_DATE2)) ORDER BY _DATE ASC;", New SqlConnection(String.Format(_connection, BazaPath)))
         ta_values.SelectCommand.Parameters.Add("@_GOSNUM", SqlDbType.BigInt)
         ta_values.SelectCommand.Parameters.Add("@_DATE1", SqlDbType.DateTime)
         ta_values.SelectCommand.Parameters.Add("@_DATE2", SqlDbType.DateTime)
 
         ta_gosnum = New DataSet1TableAdapters.GOSNUMTableAdapter
-        ta_gosnum.Connection = New SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", BazaPath))
-        ta_gosnum.Adapter.SelectCommand = New SqlCommand("SELECT ID, _GOSNUM, _ID_DEVICE FROM [GOSNUM]", New SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", BazaPath)))
+        ta_gosnum.Connection = New SqlConnection(String.Format(_connection, BazaPath))
+        ta_gosnum.Adapter.SelectCommand = New SqlCommand("SELECT ID, _GOSNUM, _ID_DEVICE FROM [GOSNUM]", New SqlConnection(String.Format(_connection, BazaPath)))
 
         VALUES = New DataSet1.VALUESDataTable
         'Создание таблиц данных
@@ -52,7 +54,7 @@ Public Class clSQL
     Public Function SelectYearFromDB(ByVal id As ULong) As Integer()
         Dim t As Date = Now
         Dim tag As New ArrayList
-        Dim sqlconn As SqlConnection = New SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", _bazapath))
+        Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
         Dim sqlcmd As SqlCommand = New SqlCommand("SELECT DISTINCT DATEPART(YY,_DATE) FROM [VALUES] WHERE _GOSNUM=@_GOSNUM ORDER BY DATEPART(YY,_DATE) ASC", sqlconn)
         sqlcmd.Parameters.Add("@_GOSNUM", SqlDbType.BigInt)
         sqlcmd.Parameters("@_GOSNUM").Value = id
@@ -77,7 +79,7 @@ Public Class clSQL
     Public Function SelectMonthFromDB(ByVal id As ULong, ByVal year As Integer) As Integer()
         Dim t As Date = Now
         Dim tag As New ArrayList
-        Dim sqlconn As SqlConnection = New SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", _bazapath))
+        Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
 
         ' The bounds are exclusive. For example, year 2020 gives 2019-12-31 23:59:59 < _DATE <
         ' 2021-01-01 00:00:00, so midnight of the next year is left out.
@@ -107,7 +109,7 @@ Public Class clSQL
     Public Function SelectDayFromDB(ByVal id As ULong, ByVal year As Integer, ByVal month As Integer) As Integer()
         Dim t As Date = Now
         Dim tag As New ArrayList
-        Dim sqlconn As SqlConnection = New SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", _bazapath))
+        Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
 
         ' Both bounds are exclusive, so the window starts one second before the month. For
         ' example, 2021 and 3 give 2021-02-28 23:59:59 < _DATE < 2021-04-01 00:00:00. For
@@ -140,7 +142,7 @@ Public Class clSQL
     Public Function DelValues(ByVal id As Integer, ByVal begin As Date, ByVal [end] As Date) As Integer
         Dim t As Date = Now
         Dim tag As New ArrayList
-        Dim sqlconn As SqlConnection = New SqlConnection(String.Format("Data Source=.\SQLEXPRESS;AttachDbFilename={0};Integrated Security=True;User Instance=True", _bazapath))
+        Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
         ' Only rows of this vehicle with begin < _DATE < end are removed. Rows exactly at a bound
         ' stay.
         Dim sqlcmd As SqlCommand = New SqlCommand("DELETE FROM [VALUES] WHERE (_GOSNUM=@_GOSNUM AND (_DATE>@_DATE1 AND _DATE<@_DATE2))", sqlconn)

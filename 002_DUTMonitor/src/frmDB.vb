@@ -1,6 +1,50 @@
 Partial Public Class frmDB
 
     Dim sql As clSQL
+    Dim rw As RWini.clRWini
+
+    Public Sub New()
+        InitializeComponent()
+        ' The database path and the connection come from the settings file that DUT writes.
+        rw = New RWini.clRWini
+        sql = New clSQL(rw.BAZA_PATH, rw.CONNECTION_STRING)
+        sql.FillGosNum()
+        GOSNUMBindingSource.DataSource = sql.GOSNUM
+        VALUESBindingSource.DataSource = sql.VALUES
+        DataGridView1.DataSource = VALUESBindingSource
+    End Sub
+
+    ''' <summary>
+    ''' A vehicle chosen: its years replace the tree, and the readings of the previous one go.
+    ''' </summary>
+    Private Sub GOSNUMBindingSource_PositionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles GOSNUMBindingSource.PositionChanged
+        TreeView1.Nodes.Clear()
+        sql.VALUES.Clear()
+        _begin = Nothing
+        _end = Nothing
+        If GOSNUMBindingSource.Current Is Nothing Then Return
+        OBJECT_cmb.Tag = CType(GOSNUMBindingSource.Current, DataRowView)("ID")
+        For Each year As Integer In SelectYearFromDB(OBJECT_cmb.Tag)
+            TreeView1.Nodes.Add(year.ToString)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the readings of the day selected in the tree, over the same range that shows them.
+    ''' </summary>
+    Private Sub btnDelDateValue_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnDelDateValue.Click
+        Dim node As TreeNode = TreeView1.SelectedNode
+        If node Is Nothing OrElse node.Level <> 2 Then
+            INFO_ts.Text = "Выберите дату в дереве"
+            Return
+        End If
+        Dim d As New Date(node.Parent.Parent.Text, node.Parent.Name, node.Text)
+        Dim count As Integer = sql.DelValues(OBJECT_cmb.Tag, d.AddSeconds(-1), d.AddDays(1))
+        _begin = Nothing
+        _end = Nothing
+        node.Remove()
+        INFO_ts.Text = String.Format("Удалено строк - {0} за {1}", count, d.ToShortDateString)
+    End Sub
     Private Sub frmDB_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The position-changed handler is called directly with no event args.
         GOSNUMBindingSource_PositionChanged(GOSNUMBindingSource, Nothing)
