@@ -14,8 +14,15 @@ Public Class UiHost
     Public Sub New(ByVal create As Func(Of Form))
         Dim shown As New ManualResetEventSlim()
         Dim made As Form = Nothing
+        Dim failed As Exception = Nothing
         ui = New Thread(Sub()
-                            made = create()
+                            Try
+                                made = create()
+                            Catch ex As Exception
+                                failed = ex
+                                shown.Set()
+                                Return
+                            End Try
                             AddHandler made.Shown, Sub() shown.Set()
                             Application.Run(made)
                         End Sub)
@@ -23,6 +30,7 @@ Public Class UiHost
         ui.IsBackground = True
         ui.Start()
         Assert.True(shown.Wait(30000), "the form did not show")
+        If failed IsNot Nothing Then Throw New InvalidOperationException("the form could not be made", failed)
         Form = made
     End Sub
 
@@ -47,7 +55,7 @@ Public Class UiHost
 
     ''' <summary>
     ''' Waits for a shown form of type T other than the host's (with the caption title, if given) and
-    ''' lets act answer it on the UI thread.
+    ''' lets act answer it on that form's own thread.
     ''' </summary>
     Public Sub AnswerDialog(Of T As Form)(ByVal act As Action(Of T), Optional ByVal title As String = Nothing, Optional ByVal seconds As Integer = 60)
         Dim found As T = Nothing
@@ -55,7 +63,10 @@ Public Class UiHost
                     found = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(f) f IsNot Form AndAlso f.Visible AndAlso (title Is Nothing OrElse f.Text = title))
                     Return found IsNot Nothing
                 End Function, seconds, If(title, GetType(T).Name))
-        Invoke(Sub() act(found))
+        ' An answer that opens a further dialog returns only when that one closes: its failures
+        ' are raised here only when it ends within a few seconds.
+        Dim answered As IAsyncResult = found.BeginInvoke(Sub() act(found))
+        If answered.AsyncWaitHandle.WaitOne(5000) Then found.EndInvoke(answered)
     End Sub
 
     ''' <summary>
@@ -68,11 +79,17 @@ Public Class UiHost
                               End Sub, title)
     End Sub
 
+    ''' <summary>
+    ''' Closes every open form, a dialog left by a failed test too, so that the next test starts
+    ''' clean.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Invoke(Sub() Form.Close())
-        Catch ex As Exception
-        End Try
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToArray()
+            Try
+                f.Invoke(Sub() f.Close())
+            Catch ex As Exception
+            End Try
+        Next
         ui.Join(10000)
     End Sub
 End Class

@@ -207,7 +207,7 @@ Public Class clAprocsimation
             Set(ByVal Value As DataTable)
             End Set
         End Property
-        Public SlivDetails As DataTable
+        Public SlivDetails As DataTable = DetailsTable()
 
         <System.ComponentModel.Category("Сливы")> _
             <System.ComponentModel.Browsable(True)> _
@@ -265,7 +265,22 @@ Public Class clAprocsimation
             Set(ByVal Value As DataTable)
             End Set
         End Property
-        Public ZapravkiDetails As DataTable
+        Public ZapravkiDetails As DataTable = DetailsTable()
+
+        ''' <summary>
+        ''' The start and end rows of each drain or refuel: the columns that clSQL.FillValues reads.
+        ''' </summary>
+        Private Shared Function DetailsTable() As DataTable
+            Dim t As New DataTable
+            t.Columns.Add("ID", GetType(Long))
+            t.Columns.Add("_GOSNUM", GetType(Long))
+            t.Columns.Add("_DATE", GetType(Date))
+            t.Columns.Add("_TEMP", GetType(Double))
+            t.Columns.Add("_LEVEL", GetType(Double))
+            t.Columns.Add("_DIST", GetType(Double))
+            t.Columns.Add("_STATUS", GetType(Integer))
+            Return t
+        End Function
 
         <System.ComponentModel.Category("Заправки")> _
             <System.ComponentModel.Browsable(True)> _

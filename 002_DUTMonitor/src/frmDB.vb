@@ -18,12 +18,14 @@ Partial Public Class frmDB
     ''' A vehicle chosen: its years replace the tree, and the readings of the previous one go.
     ''' </summary>
     Private Sub GOSNUMBindingSource_PositionChanged(ByVal sender As Object, ByVal e As EventArgs) Handles GOSNUMBindingSource.PositionChanged
+        ' The designer's binding already moves the position, before the constructor makes sql.
+        If sql Is Nothing Then Return
         TreeView1.Nodes.Clear()
         sql.VALUES.Clear()
         _begin = Nothing
         _end = Nothing
-        If GOSNUMBindingSource.Current Is Nothing Then Return
-        OBJECT_cmb.Tag = CType(GOSNUMBindingSource.Current, DataRowView)("ID")
+        If GOSNUMBindingSource.Position < 0 OrElse GOSNUMBindingSource.Position >= sql.GOSNUM.Count Then Return
+        OBJECT_cmb.Tag = CType(GOSNUMBindingSource.List(GOSNUMBindingSource.Position), DataRowView)("ID")
         For Each year As Integer In SelectYearFromDB(OBJECT_cmb.Tag)
             TreeView1.Nodes.Add(year.ToString)
         Next

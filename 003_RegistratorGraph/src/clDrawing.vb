@@ -31,13 +31,14 @@ Public Class clDrawing
 
     Private ImgSlivObjs As ArrayList = New ArrayList
     ''' <summary>
-    ''' Loaded at construction from the application folder. Image.FromFile throws if the file is
-    ''' missing and keeps the file locked while the image lives.
+    ''' Loaded at construction from the application folder (a path joined for any system: GDI+
+    ''' reads the name as it is). Image.FromFile throws if the file is missing and keeps the file
+    ''' locked while the image lives.
     ''' </summary>
-    Private ImageSliv As Image = image.fromfile(My.Application.Info.DirectoryPath + "\efuel_out.bmp")
+    Private ImageSliv As Image = image.fromfile(IO.Path.Combine(My.Application.Info.DirectoryPath, "efuel_out.bmp"))
 
     Private ImgZapravkaObjs As ArrayList = New ArrayList
-    Private ImageZapravka As Image = image.fromfile(My.Application.Info.DirectoryPath + "\efuel_in.bmp")
+    Private ImageZapravka As Image = image.fromfile(IO.Path.Combine(My.Application.Info.DirectoryPath, "efuel_in.bmp"))
 
     Private ArrowObjsList As ArrayList = New ArrayList
     Private TextObjsList As ArrayList = New ArrayList

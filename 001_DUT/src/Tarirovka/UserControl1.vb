@@ -170,7 +170,18 @@ Namespace Tarirovka
         ''' The full tank: the sum of the volumes of all steps, filled or drained.
         ''' </summary>
         Public Function GetFullCapacity() As Double
-            Return Points().SumCapacity
+            Return Steps().SumCapacity
+        End Function
+
+        ''' <summary>
+        ''' The rows in the order ID: each a reading and the volume of its step.
+        ''' </summary>
+        Private Function Steps() As clValuesGraf
+            Dim result As New clValuesGraf
+            For Each row As DataSet1.tblDataRow In mVal.Select("", "ID")
+                result.Add(row.Freq, row.Bulk)
+            Next
+            Return result
         End Function
 
         ''' <summary>
@@ -178,10 +189,7 @@ Namespace Tarirovka
         ''' the steps so far when filling, the full tank less it when draining.
         ''' </summary>
         Private Function Points() As clValuesGraf
-            Dim steps As New clValuesGraf
-            For Each row As DataSet1.tblDataRow In mVal.Select("", "ID")
-                steps.Add(row.Freq, row.Bulk)
-            Next
+            Dim steps As clValuesGraf = Me.Steps()
             Dim full As Double = steps.SumCapacity
             Dim result As New clValuesGraf
             Dim sum As Double = 0

@@ -1,0 +1,81 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports DUTMonitor
+
+''' <summary>
+''' DUTMonitor's frmDB against the database stand-in, and the two library classes that no form
+''' calls (RegistratorGraph.clDrawing, DUTMonitor.clAprocsimation).
+''' </summary>
+Public Class MonitorTests
+    Private Shared Function Readings(ByVal ParamArray points()() As Double) As DataSet1.VALUESDataTable
+        Dim t As New DataSet1.VALUESDataTable
+        Dim start As New Date(2026, 3, 5, 8, 0, 0)
+        For i As Integer = 0 To points.Length - 1
+            t.AddVALUESRow(Nothing, start.AddMinutes(points(i)(0)), 20, points(i)(1), i * 100, 1, 0, 0, 0)
+        Next
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub VehicleTreeShowsDaysAndDeletesOne()
+        Using db As New SqlServer()
+            Dim sql As New clSQL(db.DatabasePath, db.ConnectionString)
+            sql.FillGosNum()
+            sql.GOSNUM.AddGOSNUMRow("Е777КХ", 1001)
+            sql.ta_gosnum.Update(sql.GOSNUM)
+            Dim id As Long = sql.GOSNUM(0).ID
+            Using conn As New SqlClient.SqlConnection(String.Format(db.ConnectionString, db.DatabasePath))
+                conn.Open()
+                For Each t As Date In {New Date(2026, 3, 5, 8, 0, 0), New Date(2026, 3, 5, 9, 0, 0), New Date(2026, 3, 6, 9, 0, 0)}
+                    Dim cmd As New SqlClient.SqlCommand("INSERT INTO [VALUES] (_GOSNUM, _DATE, _TEMP, _LEVEL, _DIST, _STATUS, _SPEED, _SLIV, _ZAPRAVKA) VALUES (@id, @d, 20, 50, 0, 1, 0, 0, 0)", conn)
+                    cmd.Parameters.Add("@id", SqlDbType.BigInt).Value = id
+                    cmd.Parameters.Add("@d", SqlDbType.DateTime).Value = t
+                    cmd.ExecuteNonQuery()
+                Next
+            End Using
+            Dim rw As New RWini.clRWini()
+            rw.BAZA_PATH = db.DatabasePath
+            rw.CONNECTION_STRING = db.ConnectionString
+            Using host As New UiHost(Function() New frmDB())
+                Dim form As frmDB = CType(host.Form, frmDB)
+                Dim click As Action(Of TreeNode) = Sub(node)
+                                                       form.TreeView1.SelectedNode = node
+                                                       GetType(frmDB).GetMethod("TreeView1_NodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {form.TreeView1, New TreeNodeMouseClickEventArgs(node, MouseButtons.Left, 1, 0, 0)})
+                                                   End Sub
+                host.Invoke(Sub()
+                                Assert.Equal(New String() {"2026"}, form.TreeView1.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text).ToArray())
+                                click(form.TreeView1.Nodes(0))
+                                click(form.TreeView1.Nodes(0).Nodes(0))
+                                Assert.Equal(2, form.TreeView1.Nodes(0).Nodes(0).Nodes.Count)
+                                click(form.TreeView1.Nodes(0).Nodes(0).Nodes(0))
+                                ' The grid's row for a new entry is in the list too, with no date.
+                                Assert.Equal(2, form.VALUESBindingSource.List.Cast(Of DataRowView).Count(Function(r) Not IsDBNull(r("_DATE"))))
+                                Assert.Same(form.VALUESBindingSource, form.DataGridView1.DataSource)
+                                GetType(frmDB).GetMethod("btnDelDateValue_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {Nothing, EventArgs.Empty})
+                                Assert.StartsWith("Удалено строк - 2", form.INFO_ts.Text)
+                            End Sub)
+            End Using
+            Assert.Equal(New Integer() {6}, sql.SelectDayFromDB(id, 2026, 3))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DrawingPutsADaysReadingsIntoTheGraph()
+        Dim zgc As New ZedGraph.ZedGraphControl()
+        Dim drawing As New RegistratorGraph.clDrawing(zgc)
+        Dim day As DataSet1.VALUESDataTable = Readings({0, 100}, {60, 90}, {120, 80}, {180, 70})
+        drawing.DrawingCurves(day, New Date(2026, 3, 5), New Date(2026, 3, 6))
+        Assert.Equal(4, drawing.cCurve.Points.Count)
+        Assert.Equal(90, drawing.cCurve.Points(1).Y)
+        Assert.Equal(New Date(2026, 3, 5, 9, 0, 0).ToOADate, drawing.cCurve.Points(1).X, 6)
+    End Sub
+
+    <Fact>
+    Public Sub AnalysisFindsARefuelAndADrain()
+        Dim day As DataSet1.VALUESDataTable = Readings({0, 100}, {1, 100}, {2, 200}, {3, 200}, {4, 150}, {5, 150})
+        Dim analysis As clAprocsimation.cAnaliseDates = New clAprocsimation().GetAnaliseDates(day)
+        Assert.Equal(1, analysis.CountZapravki)
+        Assert.Equal(100, analysis.AllZapravkiCapasity)
+        Assert.Equal(1, analysis.CountSliv)
+    End Sub
+End Class
