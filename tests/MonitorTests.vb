@@ -48,9 +48,8 @@ Public Class MonitorTests
                                 click(form.TreeView1.Nodes(0).Nodes(0))
                                 Assert.Equal(2, form.TreeView1.Nodes(0).Nodes(0).Nodes.Count)
                                 click(form.TreeView1.Nodes(0).Nodes(0).Nodes(0))
-                                ' The grid's row for a new entry is in the list too, with no date.
-                                Assert.Equal(2, form.VALUESBindingSource.List.Cast(Of DataRowView).Count(Function(r) Not IsDBNull(r("_DATE"))))
-                                Assert.Same(form.VALUESBindingSource, form.DataGridView1.DataSource)
+                                ' The grid's row for a new entry has no date.
+                                Assert.Equal(2, form.DataGridView1.Rows.Cast(Of DataGridViewRow).Count(Function(r) TypeOf r.Cells("_DATE").Value Is Date))
                                 GetType(frmDB).GetMethod("btnDelDateValue_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, New Object() {Nothing, EventArgs.Empty})
                                 Assert.StartsWith("Удалено строк - 2", form.INFO_ts.Text)
                             End Sub)

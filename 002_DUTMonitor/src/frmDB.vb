@@ -63,6 +63,9 @@ Partial Public Class frmDB
             _end = date_end
             Dim StartTime As Date = Now
             sql.FillValues(CInt(id), _begin, _end)
+            ' Mono's grid misses rows loaded by a fill; binding it again shows them.
+            DataGridView1.DataSource = Nothing
+            DataGridView1.DataSource = VALUESBindingSource
             INFO_ts.Text = String.Format("Время запроса - {0}сек.    Получено строк - {1}", Now.Subtract(StartTime).TotalSeconds, sql.VALUES.Count)
         End If
     End Sub
