@@ -286,7 +286,6 @@ Public Class DutTests
                                                         CType(f.GOSNUMBindingSource.DataSource, DUT.DataSet1.GOSNUMDataTable).AddGOSNUMRow("К001РА", 1001)
                                                         f.btnOk.PerformClick()
                                                     End Sub)
-
             rig.Host.WaitFor(Function() Application.OpenForms.OfType(Of DUT.frmOptionSave)().Single().RegistratorDataSet.GOSNUM.Rows.Cast(Of DataRow)().Any(Function(r) r.RowState = DataRowState.Unchanged), 30, "vehicle saved")
             rig.Host.AnswerDialog(Of DUT.frmOptionSave)(Sub(f) f.btnOk.PerformClick())
             rig.Host.AnswerDialog(Of Device.frmDataSelect)(Sub(f) f.btnOk.PerformClick())

@@ -95,6 +95,22 @@ Partial Public Class clDevice
         target.ResetKoef(False)
     End Sub
 
+    ''' <summary>
+    ''' Ends a piece of work: sensor polling is switched back on where the device can sum, and the
+    ''' port is closed unless the stream runs. Returns the failed exchanges.
+    ''' </summary>
+    Private Function SwitchPollingOn(ByVal adress As Byte) As Integer
+        Dim err As Integer = 0
+        'переключить опрос
+        If Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Сумматор) > -1 Then
+            Dim rec() As Byte = {0}
+            If Not comport.SendRec(adress, rec, 25, New Byte() {1}, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then err += 1
+            Threading.Thread.Sleep(100)
+        End If
+        If ThreadValuesStatus = False Then Me.serial.Close()
+        Return err
+    End Function
+
     '---------------------------------------------------
     ' Чтение всех параметров (verify = True: для сверки)
     Private Sub DoWork_ReadAll(ByVal verify As Object)
@@ -145,13 +161,7 @@ Partial Public Class clDevice
                 Next
                 DeviceDevice.ResetKoef(False)
 
-                'переключить опрос
-                If Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Сумматор) > -1 Then
-                    data = New Byte() {1}
-                    If Not comport.SendRec(adress, rec, 25, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then err += 1
-                    Threading.Thread.Sleep(100)
-                End If
-                If ThreadValuesStatus = False Then Me.serial.Close()
+                err += SwitchPollingOn(adress)
                 If err = 0 Then
                     MessageBoxRezult = DialogResult.OK
                     SubUIMessage("Чтение успешно завершено.", count_all, count_all)
@@ -234,13 +244,7 @@ Partial Public Class clDevice
                     End If
                 End If
 
-                'переключить опрос
-                If Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Сумматор) > -1 Then
-                    data = New Byte() {1}
-                    If Not comport.SendRec(adress, rec, 25, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then err += 1
-                    Threading.Thread.Sleep(100)
-                End If
-                If ThreadValuesStatus = False Then Me.serial.Close()
+                err += SwitchPollingOn(adress)
                 If err = 0 Then
                     DeviceProgram.Reset(False)
                     DeviceProgram.ResetKoef(False)
@@ -324,13 +328,7 @@ Partial Public Class clDevice
                     err += 1
                 End If
 
-                'переключить опрос
-                If Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Сумматор) > -1 Then
-                    data = New Byte() {1}
-                    If Not comport.SendRec(adress, rec, 25, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then err += 1
-                    Threading.Thread.Sleep(100)
-                End If
-                If ThreadValuesStatus = False Then Me.serial.Close()
+                err += SwitchPollingOn(adress)
 
                 If err = 0 Then
                     If CLng(value) = -1 Then
