@@ -1,13 +1,13 @@
-# Builds the stand-in libraries from stubs/native and the solution; `make test` runs the tests
-# under Xvfb with Mono, the way .ci/run does.
+# Builds the stand-in libraries from stubs/native and the solution in Release, as the program
+# ships; `make test` runs the tests under Xvfb with Mono, the way .ci/run does.
 NATIVE = stubs/native/libkernel32.so stubs/native/libuser32.so stubs/native/libptyserial.so
 RUN_ENV = MONO_IOMAP=all LD_LIBRARY_PATH=$(CURDIR)/stubs/native LD_PRELOAD=$(CURDIR)/stubs/native/libptyserial.so
 
 build: $(NATIVE)
-	dotnet build DUT.slnx
+	dotnet build DUT.slnx -c Release
 
 test: build
-	$(RUN_ENV) xvfb-run -a dotnet test DUT.slnx --no-build
+	$(RUN_ENV) xvfb-run -a dotnet test DUT.slnx -c Release --no-build
 
 stubs/native/lib%.so: stubs/native/%.c
 	gcc -shared -fPIC -O2 -Wall -o $@ $< -ldl

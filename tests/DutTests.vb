@@ -103,6 +103,8 @@ Public Class DutTests
             Assert.Equal("v3", rig.Main.tsProtokolV.Text)
             Assert.Equal(500D, rig.Main.SENSORLEN_nud.Value)
             Assert.Equal("9600,n,8,1", rig.Main.RS232_Param_lbl.Text)
+            ' The simulator's LLS interval is 1, the designer's 5.
+            Assert.Equal(1D, rig.Main.OM_INTERVAL_NUD.Value)
         End Using
     End Sub
 
@@ -306,6 +308,7 @@ Public Class DutTests
             rig.Click("btnTrackKalibrovka_Click")
             rig.Finished(clDevice.eCMD.TrackKoef)
             Assert.Equal(-1.0, rig.Main.device.DeviceProgram.KOEFTRACK)
+            Assert.Equal("Остановить калибровку пройденного пути", rig.Main.btnTrackKalibrovka.Text)
             rig.Click("btnTrackKalibrovka_Click")
             rig.Host.AnswerDialog(Of Device.frmDist)(Sub(f)
                                                          f.DISTANTION.Value = 1000
@@ -313,6 +316,8 @@ Public Class DutTests
                                                      End Sub)
             rig.Finished(clDevice.eCMD.TrackKoef)
             Assert.True(rig.Main.device.DeviceProgram.KOEFTRACK > 0)
+            Assert.Equal(CDec(rig.Main.device.DeviceProgram.KOEFTRACK), rig.Main.KOEFTRACK_nud.Value)
+            Assert.Equal("Начать калибровку пройденного пути", rig.Main.btnTrackKalibrovka.Text)
         End Using
     End Sub
 

@@ -59,6 +59,34 @@ Public Class MonitorTests
     End Sub
 
     <Fact>
+    Public Sub VehicleEditorSavesOnOkAndCancelChangesNothing()
+        Using db As New SqlServer()
+            Dim rw As New RWini.clRWini()
+            rw.BAZA_PATH = db.DatabasePath
+            rw.CONNECTION_STRING = db.ConnectionString
+            Using host As New UiHost(Function() New frmDB())
+                Dim form As frmDB = CType(host.Form, frmDB)
+                Dim addAvto As MethodInfo = GetType(frmDB).GetMethod("btnAddAvto_Click", BindingFlags.NonPublic Or BindingFlags.Instance)
+                For Each ok As Boolean In {False, True}
+                    form.BeginInvoke(Sub() addAvto.Invoke(form, New Object() {Nothing, EventArgs.Empty}))
+                    host.AnswerDialog(Of frmGosNum)(Sub(f)
+                                                        CType(f.GOSNUMBindingSource.DataSource, DataSet1.GOSNUMDataTable).AddGOSNUMRow(If(ok, "М321ОТ", "А000АА"), 1001)
+                                                        Dim button As Button = If(ok, f.btnOk, f.btnCancel)
+                                                        button.PerformClick()
+                                                    End Sub)
+                    host.WaitFor(Function() Not Application.OpenForms.OfType(Of frmGosNum)().Any(Function(f) f.Visible), 30, "editor closed")
+                Next
+                host.WaitFor(Function() form.OBJECT_cmb.Items.Count > 0, 30, "vehicle listed")
+                Assert.Equal(New String() {"М321ОТ"}, host.Invoke(Of String())(Function() form.OBJECT_cmb.Items.Cast(Of Object)().Select(Function(i) form.OBJECT_cmb.GetItemText(i)).ToArray()))
+            End Using
+            Dim sql As New clSQL(db.DatabasePath, db.ConnectionString)
+            sql.FillGosNum()
+            Assert.Equal(1, sql.GOSNUM.Count)
+            Assert.Equal("М321ОТ", sql.GOSNUM(0)._GOSNUM)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub DrawingPutsADaysReadingsIntoTheGraph()
         Dim zgc As New ZedGraph.ZedGraphControl()
         Dim drawing As New RegistratorGraph.clDrawing(zgc)

@@ -309,6 +309,8 @@ Partial Public Class frmMain
 
                 VisblePanel(True)
 
+                If device.DeviceProgram.GetTypeDevice <> 0 Then InitPanel(True)
+
             Case clDevice.eCMD.Simple '===================================================================================================
 
                 VisblePanel(True)

@@ -337,6 +337,7 @@ Partial Public Class frmMain
       End Select
 
       MD_INTERVAL_NUD.Value = device.DeviceProgram.CENTRONIX_MD_INTERVAL()
+      OM_INTERVAL_NUD.Value = device.DeviceProgram.CENTRONIX_OM_INTERVAL()
       ' Called with Nothing arguments to bring the dependent controls in line with the checkbox
       ' just loaded. The handler must not use sender.
       MD_1WIRE_CHK_Click(Nothing, Nothing)

@@ -132,11 +132,15 @@ Partial Public Class frmDB
 
     Private Sub btnAddAvto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAvto.Click
         Dim s As New DataSet1.GOSNUMDataTable
-        ' frmGosNum gets a copy of sql.GOSNUM, and that copy is disposed after the dialog closes.
+        ' frmGosNum edits a copy of sql.GOSNUM; on OK the copy is written to the database and the
+        ' list filled again from it, and the copy is disposed after the dialog closes.
         s = sql.GOSNUM.Copy
 
         Dim Fi As New frmGosNum(s)
-        Fi.ShowDialog()
+        If Fi.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            sql.ta_gosnum.Update(s)
+            sql.FillGosNum()
+        End If
         Fi.Dispose()
         Fi = Nothing
         s.Dispose()
