@@ -33,7 +33,7 @@ Public Class DeviceTests
         End Function
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            Host.Dispose()
+            Host.Close(Function() Not Device.IsProgress)
             Device.Dispose()
             Sim.Dispose()
         End Sub
@@ -108,8 +108,7 @@ Public Class DeviceTests
     <Fact>
     Public Sub RecorderReadToFileHoldsItsRecords()
         Using rig As New Rig("--type 5")
-            Dim file As String = Path.Combine(Path.GetTempPath(), "registrator_test.txt")
-            If IO.File.Exists(file) Then IO.File.Delete(file)
+            Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
             Dim answer = Threading.Tasks.Task.Run(Sub() rig.Host.AnswerFileDialog("Save As", file, "Save"))
             Assert.Equal(DialogResult.OK, rig.Run(clDevice.eCMD.ReadEEtoFile, CLng(-1)))
             answer.Wait()

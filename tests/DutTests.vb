@@ -71,9 +71,9 @@ Public Class DutTests
 
         Public Sub Dispose() Implements IDisposable.Dispose
             Main.device.ThreadValuesStatus = False
-            Host.WaitFor(Function() Not Main.device.IsProgress, 30, "idle")
-            Host.Dispose()
+            Dim idle As Boolean = Host.Close(Function() Not Main.device.IsProgress)
             Sim.Dispose()
+            Assert.True(idle, "waited for idle")
         End Sub
     End Class
 
@@ -141,8 +141,7 @@ Public Class DutTests
 
     <Fact>
     Public Sub SavedConfigurationOpensAgain()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "dut_config_test.gcf")
-        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".gcf")
         Using rig As New Rig()
             rig.Host.Invoke(Sub() rig.Main.TIZM_nud.Value = 45)
             rig.Click("btnSave_Click")
@@ -207,8 +206,7 @@ Public Class DutTests
 
     <Fact>
     Public Sub RecorderClockMemoryAndReadToFile()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "dut_records_test.txt")
-        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
         Using rig As New Rig("--type 5")
             rig.Click("btnSetTime_Click")
             rig.Finished(clDevice.eCMD.WriteDateTime)
@@ -244,8 +242,7 @@ Public Class DutTests
     End Sub
     <Fact>
     Public Sub CalibrationTablesAreSavedOpenedAndWritten()
-        Dim file As String = Path.Combine(Path.GetTempPath(), "dut_tables_test.txt")
-        If IO.File.Exists(file) Then IO.File.Delete(file)
+        Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".txt")
         Using rig As New Rig()
             rig.Host.Invoke(Sub()
                                 rig.Main.TARIROVKA0.Val = rig.Main.ConvertToTable("1" & vbTab & "100" & vbTab & "10" & vbCrLf & "2" & vbTab & "200" & vbTab & "10" & vbCrLf & "3" & vbTab & "300" & vbTab & "10" & vbCrLf)

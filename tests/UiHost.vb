@@ -35,11 +35,20 @@ Public Class UiHost
     End Sub
 
     Public Sub Invoke(ByVal action As Action)
-        Form.Invoke(action)
+        Invoke(Function()
+                   action()
+                   Return True
+               End Function)
     End Sub
 
+    ''' <summary>
+    ''' Runs f on the UI thread; a thread that does not answer within a minute fails the test
+    ''' instead of stopping the run.
+    ''' </summary>
     Public Function Invoke(Of T)(ByVal f As Func(Of T)) As T
-        Return CType(Form.Invoke(f), T)
+        Dim pending As IAsyncResult = Form.BeginInvoke(f)
+        If Not pending.AsyncWaitHandle.WaitOne(60000) Then Throw New TimeoutException("the form's thread did not answer")
+        Return CType(Form.EndInvoke(pending), T)
     End Function
 
     ''' <summary>
@@ -79,17 +88,35 @@ Public Class UiHost
                               End Sub, title)
     End Sub
 
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Close(Nothing)
+    End Sub
+
     ''' <summary>
     ''' Closes every open form, a dialog left by a failed test too, so that the next test starts
-    ''' clean.
+    ''' clean: the dialogs first, again until idle holds (a device worker that showed one ends on
+    ''' the host's thread) or 30 s pass, then the host's form. Returns whether idle held.
     ''' </summary>
-    Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToArray()
-            Try
-                f.Invoke(Sub() f.Close())
-            Catch ex As Exception
-            End Try
-        Next
+    Public Function Close(ByVal idle As Func(Of Boolean)) As Boolean
+        Dim until As DateTime = Now.AddSeconds(30)
+        Dim done As Boolean
+        Do
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().Where(Function(o) o IsNot Form).ToArray()
+                CloseForm(f)
+            Next
+            done = idle Is Nothing OrElse idle()
+            If done OrElse Now > until Then Exit Do
+            Thread.Sleep(100)
+        Loop
+        CloseForm(Form)
         ui.Join(10000)
+        Return done
+    End Function
+
+    Private Shared Sub CloseForm(ByVal f As Form)
+        Try
+            f.BeginInvoke(Sub() f.Close()).AsyncWaitHandle.WaitOne(5000)
+        Catch ex As Exception
+        End Try
     End Sub
 End Class
