@@ -843,10 +843,15 @@ Partial Public Class clDevice
                             End If
 
                             'Здесь ввести ввод пройденного пути
-                            Dim klb As New frmDist
-                            ' The dialog is shown from this worker thread. RUN starts this command
-                            ' on an STA thread for that reason.
-                            klb.ShowDialog()
+                            Dim klb As frmDist = Nothing
+                            ' The dialog is made, shown and disposed on the main form's thread: under
+                            ' Mono the caret and libgdiplus's text layout serve every window, and a
+                            ' dialog on this worker thread raced the main form's painting over them
+                            ' (crashes in XDrawLine, corrupted GLib lists).
+                            mParent.Invoke(New MethodInvoker(Sub()
+                                                                 klb = New frmDist
+                                                                 klb.ShowDialog()
+                                                             End Sub))
                             SubUIMessage("Запись пройденного пути....", count, count_all)
                             ' The distance is sent as four bytes of a UInt32. Convert.ToUInt32
                             ' rounds to the nearest whole value and throws on a negative value.
@@ -857,7 +862,7 @@ Partial Public Class clDevice
                             Else
                                 err += 1
                             End If
-                            klb.Dispose()
+                            mParent.Invoke(New MethodInvoker(AddressOf klb.Dispose))
                             klb = Nothing
                             'чтение коэффициента
                             SubUIMessage("Чтение коэффициента пройденного пути....", count, count_all)
