@@ -88,7 +88,8 @@ Public Class DutTests
                                                           f.chLog.Checked = False
                                                           f.btnOk.PerformClick()
                                                       End Sub)
-            rig.Host.WaitFor(Function() rig.Main.device.ThreadValuesStatus OrElse rig.Main.device.IsProgress, 30, "auto-measure connect")
+            ' Auto-measure connects at once: the search ends, found or not.
+            rig.Finished(clDevice.eCMD.DetectDevice)
         End Using
         Dim again As New RWini.clRWini()
         Assert.Equal("19200", again.BAUDRATE)

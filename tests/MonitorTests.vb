@@ -88,13 +88,15 @@ Public Class MonitorTests
 
     <Fact>
     Public Sub DrawingPutsADaysReadingsIntoTheGraph()
-        Dim zgc As New ZedGraph.ZedGraphControl()
-        Dim drawing As New RegistratorGraph.clDrawing(zgc)
-        Dim day As DataSet1.VALUESDataTable = Readings({0, 100}, {60, 90}, {120, 80}, {180, 70})
-        drawing.DrawingCurves(day, New Date(2026, 3, 5), New Date(2026, 3, 6))
-        Assert.Equal(4, drawing.cCurve.Points.Count)
-        Assert.Equal(90, drawing.cCurve.Points(1).Y)
-        Assert.Equal(New Date(2026, 3, 5, 9, 0, 0).ToOADate, drawing.cCurve.Points(1).X, 6)
+        UiHost.OnUiThread(Sub()
+                              Dim zgc As New ZedGraph.ZedGraphControl()
+                              Dim drawing As New RegistratorGraph.clDrawing(zgc)
+                              Dim day As DataSet1.VALUESDataTable = Readings({0, 100}, {60, 90}, {120, 80}, {180, 70})
+                              drawing.DrawingCurves(day, New Date(2026, 3, 5), New Date(2026, 3, 6))
+                              Assert.Equal(4, drawing.cCurve.Points.Count)
+                              Assert.Equal(90, drawing.cCurve.Points(1).Y)
+                              Assert.Equal(New Date(2026, 3, 5, 9, 0, 0).ToOADate, drawing.cCurve.Points(1).X, 6)
+                          End Sub)
     End Sub
 
     <Fact>

@@ -2,36 +2,50 @@ Imports System.Threading
 Imports System.Windows.Forms
 
 ''' <summary>
-''' Runs a form on a UI thread of its own, as the program's message loop would, for the tests
-''' that drive the parts through their forms.
+''' Runs a form on the tests' UI thread, as the program's message loop would. Every form of the
+''' tests lives on that one thread, as in the programs: Mono's WinForms keeps some state for the
+''' whole process (one caret for all windows), and a test host that gave each test's form a
+''' thread of its own crashed now and then in native code.
 ''' </summary>
 Public Class UiHost
     Implements IDisposable
 
     Public ReadOnly Form As Form
-    Private ReadOnly ui As Thread
+    Private Shared ReadOnly marshal As Control = StartUiThread()
+
+    Private Shared Function StartUiThread() As Control
+        Dim made As Control = Nothing
+        Dim ready As New ManualResetEventSlim()
+        Dim ui As New Thread(Sub()
+                                 made = New Control()
+                                 made.CreateControl()
+                                 ready.Set()
+                                 Application.Run()
+                             End Sub)
+        ui.SetApartmentState(ApartmentState.STA)
+        ui.IsBackground = True
+        ui.Start()
+        ready.Wait()
+        Return made
+    End Function
+
+    ''' <summary>
+    ''' Runs action on the UI thread, for the controls that the programs make there.
+    ''' </summary>
+    Public Shared Sub OnUiThread(ByVal action As Action)
+        marshal.Invoke(action)
+    End Sub
 
     Public Sub New(ByVal create As Func(Of Form))
         Dim shown As New ManualResetEventSlim()
         Dim made As Form = Nothing
-        Dim failed As Exception = Nothing
-        ui = New Thread(Sub()
-                            Try
-                                made = create()
-                            Catch ex As Exception
-                                failed = ex
-                                shown.Set()
-                                Return
-                            End Try
-                            AddHandler made.Shown, Sub() shown.Set()
-                            Application.Run(made)
-                        End Sub)
-        ui.SetApartmentState(ApartmentState.STA)
-        ui.IsBackground = True
-        ui.Start()
-        Assert.True(shown.Wait(30000), "the form did not show")
-        If failed IsNot Nothing Then Throw New InvalidOperationException("the form could not be made", failed)
+        OnUiThread(Sub()
+                       made = create()
+                       AddHandler made.Shown, Sub() shown.Set()
+                       made.Show()
+                   End Sub)
         Form = made
+        Assert.True(shown.Wait(30000), "the form did not show")
     End Sub
 
     Public Sub Invoke(ByVal action As Action)
@@ -95,7 +109,8 @@ Public Class UiHost
     ''' <summary>
     ''' Closes every open form, a dialog left by a failed test too, so that the next test starts
     ''' clean: the dialogs first, again until idle holds (a device worker that showed one ends on
-    ''' the host's thread) or 30 s pass, then the host's form. Returns whether idle held.
+    ''' the host's thread) or 30 s pass, then the host's form. What the closed forms leave to the
+    ''' finalizer is finalized here, while no form draws. Returns whether idle held.
     ''' </summary>
     Public Function Close(ByVal idle As Func(Of Boolean)) As Boolean
         Dim until As DateTime = Now.AddSeconds(30)
@@ -109,7 +124,8 @@ Public Class UiHost
             Thread.Sleep(100)
         Loop
         CloseForm(Form)
-        ui.Join(10000)
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
         Return done
     End Function
 
