@@ -81,11 +81,15 @@ Public Class clConvertor
                         result = clDeviceConvertor.eInterface.Radio
                     End If
             End Select
-            frm = New frmConfigConvertor(device)
             ' Without a window handle the dialog is never shown, DialogResult stays None, and the
-            ' result is Err.
+            ' result is Err. With one, it is made on the main form's thread, where it is shown: made on
+            ' this worker thread, it laid its text out through libgdiplus while the main form painted,
+            ' which corrupts memory under Mono.
             If parent.IsHandleCreated Then
+                parent.Invoke(New MethodInvoker(Sub() frm = New frmConfigConvertor(device)))
                 parent.Invoke(New delegatUIForm(AddressOf UIForm), New Object() {frm})
+            Else
+                frm = New frmConfigConvertor(device)
             End If
             If frm.DialogResult = Windows.Forms.DialogResult.OK Then
                 Select Case device.TypeDevice
