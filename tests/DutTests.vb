@@ -309,6 +309,8 @@ Public Class DutTests
             Assert.Equal("Остановить калибровку пройденного пути", rig.Main.btnTrackKalibrovka.Text)
             rig.Click("btnTrackKalibrovka_Click")
             rig.Host.AnswerDialog(Of Device.frmDist)(Sub(f)
+                                                         ' Shown on the main form's thread, not the device's.
+                                                         Assert.False(rig.Main.InvokeRequired)
                                                          f.DISTANTION.Value = 1000
                                                          f.btnOk.PerformClick()
                                                      End Sub)
