@@ -126,10 +126,16 @@ Public Class DutTests
     <Fact>
     Public Sub AppliedSettingIsReadBackAndVerifyFindsNoDifference()
         Using rig As New Rig()
-            rig.Host.Invoke(Sub() rig.Main.DELTAT_nud.Value = 33)
+            rig.Host.Invoke(Sub()
+                                rig.Main.DELTAT_nud.Value = 33
+                                rig.Main.TARIROVKA_RB.PerformClick()
+                                rig.Main.REGISTRATOR_CHK.Checked = True
+                            End Sub)
+            rig.Click("REGISTRATOR_CHK_Click")
             Assert.True(rig.Main.btnApply.Enabled)
             rig.Click("btnApply_Click")
             rig.Finished(clDevice.eCMD.WriteAll)
+            Assert.True(rig.Main.PANEL_REGISTRATOR.Enabled, "recorder panel after the write")
             rig.Click("tbnVerifyAll_Click")
             rig.Host.AnswerDialog(Of DUT.frmVerify)(Sub(f)
                                                         Assert.Equal(0, f.Differences)

@@ -286,9 +286,9 @@ Partial Public Class frmMain
 
             Case clDevice.eCMD.WriteAll, _
                  clDevice.eCMD.WriteDefault '===================================================================================================
-                FillUI(False)
-
                 VisblePanel(True)
+
+                FillUI(False)
 
                 If Rezult <> 0 Then btnApply.Enabled = False
 
