@@ -52,13 +52,22 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub UnknownHardwareIsFoundAsTypeNone()
+        Using rig As New Rig("--type 11")
+            Assert.Equal(clDeviceInfo.eDevices.NONE, rig.Device.DeviceProgram.GetTypeDevice)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub WrittenSettingIsReadBackAndVerifyShowsAnUnwrittenOne()
         Using rig As New Rig()
             Dim program As clDeviceInfo = rig.Device.DeviceProgram
             program.DELTAT = 33
+            program.SENSORLEN = 640
             program.KOEF2(1) = 2.5
             Assert.Equal(DialogResult.OK, rig.Run(clDevice.eCMD.WriteAll))
             Assert.False(program.IsChangeDeltaT)
+            Assert.False(program.IsChangeSensorLen)
             program.TIZM = 77
             Assert.Equal(DialogResult.OK, rig.Run(clDevice.eCMD.VerifyAll))
             Assert.Equal(33, rig.Device.DeviceDevice.DELTAT)

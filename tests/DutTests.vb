@@ -52,6 +52,29 @@ Public Class DutTests
         End Sub
 
         ''' <summary>
+        ''' Chooses the calibration mode and ticks the recorder, as their clicks do.
+        ''' </summary>
+        Public Sub RecorderMode()
+            Host.Invoke(Sub()
+                            Main.TARIROVKA_RB.PerformClick()
+                            Main.REGISTRATOR_CHK.Checked = True
+                        End Sub)
+            Click("REGISTRATOR_CHK_Click")
+        End Sub
+
+        ''' <summary>
+        ''' Gives the device a new address through btnADRESS_CHANGE's dialog and waits for the write.
+        ''' </summary>
+        Public Sub ChangeAddress(ByVal address As Integer)
+            Click("btnADRESS_CHANGE_Click")
+            Host.AnswerDialog(Of DUT.Dialog1)(Sub(f)
+                                                  f.ADRESS.Value = address
+                                                  f.AcceptButton.PerformClick()
+                                              End Sub)
+            Finished(clDevice.eCMD.SetNewAdress)
+        End Sub
+
+        ''' <summary>
         ''' Waits for the device command cmd to finish.
         ''' </summary>
         Public Sub Finished(ByVal cmd As clDevice.eCMD)
@@ -110,6 +133,18 @@ Public Class DutTests
     End Sub
 
     <Fact>
+    Public Sub TwoAnalogOutputsAreOfferedAfterADeviceWithOne()
+        Dim link As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Using rig As New Rig("--type 9 --link " & link, configure:=Sub(rw) rw.PORT = link), second As New Simulator("--type 10 --link " & link)
+            Assert.False(rig.Main.ANALOG_DAIPAZON2_RB.Enabled)
+            rig.Click("btnConnectUSB_Click")
+            rig.Host.WaitFor(Function() rig.Main.lblDevice.Text.Contains("Ta10w") AndAlso rig.Main.ToolStrip1.Enabled, 60, "second device read")
+            Assert.True(rig.Main.ANALOG_DAIPAZON2_RB.Enabled)
+        End Using
+        IO.File.Delete(link)
+    End Sub
+
+    <Fact>
     Public Sub ConverterDialogChoosesTheInterface()
         Using rig As New Rig("--converter usb1wire", connect:=False)
             rig.Click("btnConnectUSB_Click")
@@ -126,12 +161,8 @@ Public Class DutTests
     <Fact>
     Public Sub AppliedSettingIsReadBackAndVerifyFindsNoDifference()
         Using rig As New Rig()
-            rig.Host.Invoke(Sub()
-                                rig.Main.DELTAT_nud.Value = 33
-                                rig.Main.TARIROVKA_RB.PerformClick()
-                                rig.Main.REGISTRATOR_CHK.Checked = True
-                            End Sub)
-            rig.Click("REGISTRATOR_CHK_Click")
+            rig.Host.Invoke(Sub() rig.Main.DELTAT_nud.Value = 33)
+            rig.RecorderMode()
             Assert.True(rig.Main.btnApply.Enabled)
             rig.Click("btnApply_Click")
             rig.Finished(clDevice.eCMD.WriteAll)
@@ -151,13 +182,19 @@ Public Class DutTests
         Dim file As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".gcf")
         Using rig As New Rig()
             rig.Host.Invoke(Sub() rig.Main.TIZM_nud.Value = 45)
+            rig.RecorderMode()
             rig.Click("btnSave_Click")
             rig.Host.AnswerFileDialog("Save As", file, "Save")
             rig.Host.WaitFor(Function() IO.File.Exists(file), 30, "saved file")
-            rig.Host.Invoke(Sub() rig.Main.TIZM_nud.Value = 21)
+            rig.Host.Invoke(Sub()
+                                rig.Main.TIZM_nud.Value = 21
+                                rig.Main.NONE_RB.PerformClick()
+                            End Sub)
             rig.Click("btnOpen_Click")
             rig.Host.AnswerFileDialog("Open", file, "Open")
             rig.Host.WaitFor(Function() rig.Main.TIZM_nud.Value = 45, 30, "opened configuration")
+            ' The recorder mode of the file comes back after the "none" mode.
+            Assert.True(rig.Main.PANEL_REGISTRATOR.Enabled, "recorder panel after opening")
         End Using
     End Sub
 
@@ -189,12 +226,7 @@ Public Class DutTests
     <Fact>
     Public Sub AddressAndRs232ParametersAreWritten()
         Using rig As New Rig()
-            rig.Click("btnADRESS_CHANGE_Click")
-            rig.Host.AnswerDialog(Of DUT.Dialog1)(Sub(f)
-                                                      f.ADRESS.Value = 9
-                                                      f.AcceptButton.PerformClick()
-                                                  End Sub)
-            rig.Finished(clDevice.eCMD.SetNewAdress)
+            rig.ChangeAddress(9)
             Assert.Equal(9, rig.Main.device.DeviceDevice.ADRESS)
             rig.Click("btnSetParamRS232_Click")
             rig.Host.AnswerDialog(Of DUT.frmRS23_parametrs)(Sub(f)
@@ -208,6 +240,17 @@ Public Class DutTests
             rig.Finished(clDevice.eCMD.ReadAll)
             Assert.Equal(9, rig.Main.device.DeviceDevice.ADRESS)
             Assert.Equal(7, rig.Main.device.DeviceDevice.RS232_BAUDRATE)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AddressChangeTurnsPollingBackOnAtTheNewAddress()
+        Using rig As New Rig("--type 7")
+            ' Found through the broadcast address, then only its own address is asked.
+            rig.Host.Invoke(Sub() rig.Main.chkFindFF.Checked = True)
+            rig.Click("chkFindFF_Click")
+            rig.ChangeAddress(9)
+            Assert.Equal("Запись нового адреса успешно завершена!", rig.Main.lblInfo.Text)
         End Using
     End Sub
 
@@ -361,7 +404,31 @@ Public Class DutTests
             rig.Answer("ДУТ Конфигуратор", DialogResult.No)
             rig.Click("tsGraph_Click")
             rig.Host.WaitFor(Function() Application.OpenForms.OfType(Of DUT.frmGraph)().Any(Function(g) Curves(g).Any(Function(c) c.Points.Count > 2)), 30, "graph curves")
+            ' Closed, the graph takes no more readings from the stream that goes on.
+            Dim graph As DUT.frmGraph = rig.Host.Invoke(Function() Application.OpenForms.OfType(Of DUT.frmGraph)().First())
+            Dim curve As ZedGraph.CurveItem = rig.Host.Invoke(Function() Curves(graph).First(Function(c) c.Points.Count > 2))
+            rig.Host.Invoke(Sub() graph.Close())
+            Dim count As Integer = rig.Host.Invoke(Function() curve.Points.Count)
+            Threading.Thread.Sleep(3000)
+            Assert.Equal(count, rig.Host.Invoke(Function() curve.Points.Count))
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub TabHeaderPaintsOnlyInsideItsBounds()
+        UiHost.OnUiThread(Sub()
+                              Using tab As New DUT.clTab With {.Size = New Drawing.Size(200, 700)}, image As New Drawing.Bitmap(200, 700), g As Drawing.Graphics = Drawing.Graphics.FromImage(image)
+                                  tab.TabPages.Add(New DUT.clTabPage With {.Text = "A"})
+                                  g.Clear(Drawing.Color.White)
+                                  Dim header As New Drawing.Rectangle(0, 0, 160, 50)
+                                  GetType(DUT.clTab).GetMethod("OnDrawItem", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(tab, New Object() {New DrawItemEventArgs(g, tab.Font, header, 0, DrawItemState.None)})
+                                  For y As Integer = header.Bottom To image.Height - 1 Step 2
+                                      For x As Integer = 0 To image.Width - 1 Step 2
+                                          Assert.Equal(Drawing.Color.White.ToArgb(), image.GetPixel(x, y).ToArgb())
+                                      Next
+                                  Next
+                              End Using
+                          End Sub)
     End Sub
 
     Private Shared Function Curves(ByVal form As Control) As IEnumerable(Of ZedGraph.CurveItem)

@@ -96,6 +96,9 @@ Public Class MonitorTests
                               Assert.Equal(4, drawing.cCurve.Points.Count)
                               Assert.Equal(90, drawing.cCurve.Points(1).Y)
                               Assert.Equal(New Date(2026, 3, 5, 9, 0, 0).ToOADate, drawing.cCurve.Points(1).X, 6)
+                              ' 300 m in the last hour; 600 m, 0.6 km, in all.
+                              Assert.Equal(0.3, day(3)._SPEED, 5)
+                              Assert.InRange(drawing.dAxis.Scale.Max, 0.6, 1.0)
                           End Sub)
     End Sub
 
@@ -106,5 +109,20 @@ Public Class MonitorTests
         Assert.Equal(1, analysis.CountZapravki)
         Assert.Equal(100, analysis.AllZapravkiCapasity)
         Assert.Equal(1, analysis.CountSliv)
+        ' A slow fall with no refuel is used fuel, start less end.
+        Assert.Equal(20.0F, New clAprocsimation().GetAnaliseDates(Readings({0, 100}, {60, 90}, {120, 80})).AvgRashod1)
+        ' A drain at the default rate, 1.2 a minute for 12 minutes, is one drain.
+        Dim drain As clAprocsimation.cAnaliseDates = New clAprocsimation().GetAnaliseDates(Readings(Enumerable.Range(0, 14).Select(Function(m) New Double() {m, 100 - 1.2 * Math.Min(m, 12)}).ToArray()))
+        Assert.Equal(1, drain.CountSliv)
+        Assert.Equal(14.4, drain.AllSlivCapasity, 3)
+    End Sub
+
+    <Fact>
+    Public Sub SmoothingLeavesTheEarlierResultToTheCaller()
+        Dim aprocsimation As New clAprocsimation()
+        Dim smooth As DataTable = aprocsimation.GetAprocsimationLine(Readings({0, 100}, {1, 100.04}, {2, 100}, {3, 99.96}), 10, 1, False)
+        Dim again As DataTable = aprocsimation.GetAprocsimationLine(smooth, 10, 1, False)
+        Assert.Equal(4, smooth.Rows.Count)
+        Assert.Equal(4, again.Rows.Count)
     End Sub
 End Class

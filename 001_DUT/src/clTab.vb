@@ -88,7 +88,7 @@ Public Class clTab
         Select Case e.State
             'Задает фон вкладкам не выделенных элементов.
             Case DrawItemState.None
-                graphic.FillRectangle(New SolidBrush(SystemColors.Control), e.Bounds)
+                graphic.FillRectangle(SystemBrushes.Control, e.Bounds)
                 'То же самое, если элемент выделен, Только фон задается другой
             Case DrawItemState.Selected
                 graphic.FillRectangle(bgBrush, e.Bounds)
@@ -118,14 +118,14 @@ Public Class clTab
                 'Рисуем иконку: 
                 graphic.DrawIcon(DirectCast(TabPages(e.Index), clTabPage).IconVkladka, 4, 18 + ItemSize.Width * e.Index)
             End If
-            Dim g As Graphics = Me.CreateGraphics
-            graphic.DrawString("test", Me.Font, tf, 10, 600, sf)
+            tf.Dispose()
         Else
             ' Иначе рисуем заголовок вкладки по обычному: 
             graphic.DrawString(ch.Text, ch.Font, Brushes.Black, e.Bounds, sf)
         End If
 
         ' Высвобождаем память: 
+        bgBrush.Dispose()
         ch = Nothing
     End Sub
 

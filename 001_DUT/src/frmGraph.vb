@@ -297,6 +297,8 @@ Public Class frmGraph
   End Sub
 
   Private Sub frmGraph_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    ' Releasing the device unhooks its readings from this closed form.
+    _device = Nothing
     Me.Dispose()
   End Sub
 

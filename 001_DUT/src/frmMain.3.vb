@@ -456,12 +456,13 @@ Partial Public Class frmMain
         SaveFileDialog1.InitialDirectory = rw.GCF_PATH
 
         If FileName = "" Then
-            ' The default name comes from the current date and time. '.' and ':' become '-'
-            ' because ':' is not allowed in Windows file names. Example: dd.MM.yyyy_HH:mm:ss
-            ' becomes dd-MM-yyyy_HH-mm-ss.
+            ' The default name comes from the current date and time. '.', ':' and '/' become '-'
+            ' because ':' is not allowed in Windows file names and '/' would name a folder.
+            ' Example: dd.MM.yyyy_HH:mm:ss becomes dd-MM-yyyy_HH-mm-ss.
             Dim filename1 As String = Now.ToShortDateString & "_" & Now.ToLongTimeString
             filename1 = filename1.Replace(".", "-")
             filename1 = filename1.Replace(":", "-")
+            filename1 = filename1.Replace("/", "-")
 
             SaveFileDialog1.FileName = filename1
         Else
@@ -614,7 +615,7 @@ Partial Public Class frmMain
             If IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Аналоговый_Выход_Управляемый) > -1, True, False) Then
                 ANALOG_GRB.Enabled = True
                 ANALOG_DAIPAZON1_RB.Enabled = True
-
+                ANALOG_DAIPAZON2_RB.Enabled = True
 
             ElseIf IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Аналоговый_Выход_Не_Управляемый) > -1, True, False) Then
                 ANALOG_GRB.Enabled = True

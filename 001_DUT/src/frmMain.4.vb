@@ -228,11 +228,13 @@ Partial Public Class frmMain
         Select Case .REGIMMAIN
           Case clDeviceInfo.eRegimMain.Сумматор
             SUMMATOR_RB.Checked = True
+            REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
             lblRPInfo.Text = txtSummator
             SetFonStyleEnable(tpTarirovka)
             SetFonStyleEnable(tpSummator)
           Case clDeviceInfo.eRegimMain.Тарировка
             TARIROVKA_RB.Checked = True
+            REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
             lblRPInfo.Text = txtTaririvka
             SetFonStyleEnable(tpTarirovka)
             SetFonStyleDisable(tpSummator)

@@ -9,11 +9,12 @@ Partial Public Class frmMain
     Private Sub tsSaveDataTable_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsSaveDataTable.Click
         Me.Focus()
         SaveFileDialog2.InitialDirectory = rw.GCF_PATH
-        ' Colons from the time are not valid in Windows file names. Dots would be taken as an
-        ' extension separator.
+        ' Colons from the time are not valid in Windows file names, and slashes of a short date
+        ' would name folders. Dots would be taken as an extension separator.
         Dim S As String = Now.ToShortDateString & "_" & Now.ToLongTimeString
         S = S.Replace(".", "-")
         S = S.Replace(":", "-")
+        S = S.Replace("/", "-")
         SaveFileDialog2.FileName = S
         If SaveFileDialog2.ShowDialog = Windows.Forms.DialogResult.OK Then
             Dim T As String
@@ -80,7 +81,8 @@ Partial Public Class frmMain
                 End If
             Next
         Catch ex As Exception
-
+            ' A value that does not convert fails the whole table, so the caller reports the file.
+            Throw
         End Try
         Return A
     End Function
@@ -475,9 +477,9 @@ Partial Public Class frmMain
     Private Sub btnSetParamRS232_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetParamRS232.Click
         Dim F As New frmRS23_parametrs(device)
         If F.ShowDialog = Windows.Forms.DialogResult.OK Then
-            ' Nothing is sent when the selections match the current values. The stored codes are
-            ' the combo box indices.
-            If device.DeviceProgram.RS232_BAUDRATE(True) <> F.BaudRate.SelectedIndex Or device.DeviceDevice.RS232_PARITY(True) <> F.Parity.SelectedIndex Then
+            ' Nothing is sent when the selections match the device's values, which the dialog
+            ' shows. The stored codes are the combo box indices.
+            If device.DeviceDevice.RS232_BAUDRATE(True) <> F.BaudRate.SelectedIndex Or device.DeviceDevice.RS232_PARITY(True) <> F.Parity.SelectedIndex Then
                 device.DeviceProgram.RS232_BAUDRATE(False) = F.BaudRate.SelectedIndex
                 device.DeviceProgram.RS232_PARITY(False) = F.Parity.SelectedIndex
                 VisblePanel(False)

@@ -79,6 +79,6 @@ Partial Public Class frmMain
     ''' Only one window in the system can be locked at a time, so a second lock fails while one is
     ''' held. Every lock must be paired with the unlocking call, or the window stays frozen.
     ''' </summary>
-    Public Declare Ansi Function LockWindowUpdate Lib "user32" (ByVal hwndLock As Long) As Long
+    Public Declare Ansi Function LockWindowUpdate Lib "user32" (ByVal hwndLock As IntPtr) As Integer
 
 End Class

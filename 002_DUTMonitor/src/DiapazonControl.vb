@@ -332,9 +332,7 @@ Public Class clAprocsimation
     End Function
 
     Public Function GetAprocsimationLine(ByVal value As DataTable, ByVal interval As Integer, ByVal digit As Integer, ByVal half As Boolean) As DataTable
-        ' tbl still refers to the table returned by the previous call, so that table is emptied
-        ' here before tbl moves to a fresh copy.
-        tbl.Clear()
+        ' tbl moves to a fresh copy; the table returned by the previous call stays the caller's.
         tbl = value.Copy
         If value.Rows.Count > 0 Then
             Dim index As Integer = 0
@@ -489,7 +487,8 @@ Public Class clAprocsimation
             zn = CDbl(ZapravkaRows(ZapravkaRows.GetUpperBound(0)).Item("_LEVEL")) - CDbl(value.Rows(value.Rows.Count - 1).Item("_LEVEL"))
             R.AvgRashod1 += CSng(zn)
         Else
-            R.AvgRashod1 = CSng(CDbl(value.Rows(value.Rows.Count - 1).Item("_LEVEL")) - CDbl(value.Rows(0).Item("_LEVEL")))
+            ' The use is the start level less the end level, as between refuels above.
+            R.AvgRashod1 = CSng(CDbl(value.Rows(0).Item("_LEVEL")) - CDbl(value.Rows(value.Rows.Count - 1).Item("_LEVEL")))
         End If
         '****************************************************************************************************
         'анализ сливов
@@ -516,10 +515,10 @@ Public Class clAprocsimation
                     begin = True
                 End If
             Else
-                ' With the default -0.02 a drain ends at the first step whose rate is -0.024 per
-                ' second or higher. So it goes on only while the level falls faster than that, and
-                ' row i - 1 is the last row of the fall.
-                If raz >= TempSliv + TempSliv * 0.2 Then
+                ' With the default -0.02 a drain ends at the first step whose rate is -0.016 per
+                ' second or higher. So it goes on while the level falls faster than the rate that
+                ' started it, and row i - 1 is the last row of the fall.
+                If raz >= TempSliv - TempSliv * 0.2 Then
                     begin = False
                     raz1 = CSng(CDbl(firstVal.Item("_LEVEL")) - CDbl(value.Rows(i - 1).Item("_LEVEL")))
                     ' Falls smaller than SlivMin are not counted. Example: 80 down to 65 is 15,
@@ -603,7 +602,9 @@ Public Class DateValueEditor
         Return value
     End Function
     Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
-        e.Graphics.DrawString("Z", New Font("Microsoft Sans Serif", 7.0!, FontStyle.Bold, Drawing.GraphicsUnit.Pixel), Brushes.Red, CType(8, Single), CType(4, Single))
+        Using f As New Font("Microsoft Sans Serif", 7.0!, FontStyle.Bold, Drawing.GraphicsUnit.Pixel)
+            e.Graphics.DrawString("Z", f, Brushes.Red, CType(8, Single), CType(4, Single))
+        End Using
     End Sub
 
     Public Overrides ReadOnly Property IsDropDownResizable() As Boolean

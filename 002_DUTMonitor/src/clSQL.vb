@@ -40,7 +40,7 @@ Public Class clSQL
 #Region "БД-> GRAPH"
     Public Sub FillValues(ByVal id As Integer, ByVal begin As Date, ByVal [end] As Date)
         ' The table is cleared first so old readings never mix with the new range. If Fill fails,
-        ' the table stays empty and the error goes only to debug output.
+        ' the table stays empty and the error is shown, as DelValues shows its own.
         VALUES.Clear()
             ta_values.SelectCommand.Parameters("@_GOSNUM").Value = id
             ta_values.SelectCommand.Parameters("@_DATE1").Value = begin
@@ -48,7 +48,7 @@ Public Class clSQL
             Try
                 ta_values.Fill(VALUES)
             Catch ex As Exception
-                Debug.Print(ex.Message)
+                MessageBox.Show(ex.Message)
             End Try
     End Sub
     Public Function SelectYearFromDB(ByVal id As ULong) As Integer()
@@ -58,20 +58,23 @@ Public Class clSQL
         Dim sqlcmd As SqlCommand = New SqlCommand("SELECT DISTINCT DATEPART(YY,_DATE) FROM [VALUES] WHERE _GOSNUM=@_GOSNUM ORDER BY DATEPART(YY,_DATE) ASC", sqlconn)
         sqlcmd.Parameters.Add("@_GOSNUM", SqlDbType.BigInt)
         sqlcmd.Parameters("@_GOSNUM").Value = id
-        sqlconn.Open()
-        Dim dr As SqlDataReader = sqlcmd.ExecuteReader
-        While dr.Read
-            tag.Add(dr.GetValue(0))
-        End While
-        dr.Close()
-        sqlconn.Close()
-        ' This empties every connection pool in the process, so the next Open on any connection
-        ' string makes a new physical connection.
-        SqlConnection.ClearAllPools()
-        sqlconn.Dispose()       'Освобождение неуправляемых ресурсов
-        sqlconn = Nothing
-        sqlcmd.Dispose()        'Освобождение неуправляемых ресурсов
-        sqlcmd = Nothing
+        Try
+            sqlconn.Open()
+            Dim dr As SqlDataReader = sqlcmd.ExecuteReader
+            While dr.Read
+                tag.Add(dr.GetValue(0))
+            End While
+            dr.Close()
+        Finally
+            sqlconn.Close()
+            ' This empties every connection pool in the process, so the next Open on any connection
+            ' string makes a new physical connection.
+            SqlConnection.ClearAllPools()
+            sqlconn.Dispose()       'Освобождение неуправляемых ресурсов
+            sqlconn = Nothing
+            sqlcmd.Dispose()        'Освобождение неуправляемых ресурсов
+            sqlcmd = Nothing
+        End Try
         ' DATEPART returns int, so every element is a boxed Integer and the cast to Integer()
         ' holds. A vehicle with no readings gives an empty array.
         Return tag.ToArray(GetType(Integer))
@@ -81,9 +84,10 @@ Public Class clSQL
         Dim tag As New ArrayList
         Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
 
-        ' The bounds are exclusive. For example, year 2020 gives 2019-12-31 23:59:59 < _DATE <
-        ' 2021-01-01 00:00:00, so midnight of the next year is left out.
-        Dim d1 As New Date(year - 1, 12, 31, 23, 59, 59)
+        ' The bounds are exclusive. For example, year 2020 gives 2019-12-31 23:59:59.997 < _DATE <
+        ' 2021-01-01 00:00:00, so midnight of the next year is left out. .997 is the last time a
+        ' datetime holds before midnight, so no reading of the year before passes.
+        Dim d1 As New Date(year - 1, 12, 31, 23, 59, 59, 997)
         Dim d2 As New Date(year + 1, 1, 1, 0, 0, 0)
         Dim sqlcmd As SqlCommand = New SqlCommand("SELECT DISTINCT MONTH(_DATE) FROM [VALUES] WHERE (_GOSNUM=@_GOSNUM AND (_DATE>@_DATE1 AND _DATE<@_DATE2)) ORDER BY MONTH(_DATE) ASC", sqlconn)
         sqlcmd.Parameters.Add("@_GOSNUM", SqlDbType.BigInt)
@@ -92,18 +96,21 @@ Public Class clSQL
         sqlcmd.Parameters("@_GOSNUM").Value = id
         sqlcmd.Parameters("@_DATE1").Value = d1
         sqlcmd.Parameters("@_DATE2").Value = d2
-        sqlconn.Open()
-        Dim dr As SqlDataReader = sqlcmd.ExecuteReader
-        While dr.Read
-            tag.Add(dr.GetValue(0))
-        End While
-        dr.Close()
-        sqlconn.Close()
-        SqlConnection.ClearAllPools()
-        sqlconn.Dispose()       'Освобождение неуправляемых ресурсов
-        sqlconn = Nothing
-        sqlcmd.Dispose()        'Освобождение неуправляемых ресурсов
-        sqlcmd = Nothing
+        Try
+            sqlconn.Open()
+            Dim dr As SqlDataReader = sqlcmd.ExecuteReader
+            While dr.Read
+                tag.Add(dr.GetValue(0))
+            End While
+            dr.Close()
+        Finally
+            sqlconn.Close()
+            SqlConnection.ClearAllPools()
+            sqlconn.Dispose()       'Освобождение неуправляемых ресурсов
+            sqlconn = Nothing
+            sqlcmd.Dispose()        'Освобождение неуправляемых ресурсов
+            sqlcmd = Nothing
+        End Try
         Return tag.ToArray(GetType(Integer))
     End Function
     Public Function SelectDayFromDB(ByVal id As ULong, ByVal year As Integer, ByVal month As Integer) As Integer()
@@ -111,13 +118,13 @@ Public Class clSQL
         Dim tag As New ArrayList
         Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
 
-        ' Both bounds are exclusive, so the window starts one second before the month. For
-        ' example, 2021 and 3 give 2021-02-28 23:59:59 < _DATE < 2021-04-01 00:00:00. For
-        ' December, AddMonths rolls into January of the next year.
+        ' Both bounds are exclusive, so the window starts 3 ms (the last datetime step) before the
+        ' month. For example, 2021 and 3 give 2021-02-28 23:59:59.997 < _DATE < 2021-04-01
+        ' 00:00:00. For December, AddMonths rolls into January of the next year.
         Dim d1 As New Date(year, month, 1, 0, 0, 0)
-        Dim ta As New TimeSpan(0, 0, 1)
+        Dim ta As New TimeSpan(0, 0, 0, 0, 3)
         d1 = d1.Subtract(ta)
-        Dim d2 As Date = d1.AddSeconds(1).AddMonths(1)
+        Dim d2 As Date = d1.Add(ta).AddMonths(1)
         Dim sqlcmd As SqlCommand = New SqlCommand("SELECT DISTINCT DAY(_DATE) FROM [VALUES] WHERE (_GOSNUM=@_GOSNUM AND (_DATE>@_DATE1 AND _DATE<@_DATE2)) ORDER BY DAY(_DATE) ASC", sqlconn)
         sqlcmd.Parameters.Add("@_GOSNUM", SqlDbType.BigInt)
         sqlcmd.Parameters.Add("@_DATE1", SqlDbType.DateTime)
@@ -125,18 +132,21 @@ Public Class clSQL
         sqlcmd.Parameters("@_GOSNUM").Value = id
         sqlcmd.Parameters("@_DATE1").Value = d1
         sqlcmd.Parameters("@_DATE2").Value = d2
-        sqlconn.Open()
-        Dim dr As SqlDataReader = sqlcmd.ExecuteReader
-        While dr.Read
-            tag.Add(dr.GetValue(0))
-        End While
-        dr.Close()
-        sqlconn.Close()
-        SqlConnection.ClearAllPools()
-        sqlconn.Dispose()       'Освобождение неуправляемых ресурсов
-        sqlconn = Nothing
-        sqlcmd.Dispose()        'Освобождение неуправляемых ресурсов
-        sqlcmd = Nothing
+        Try
+            sqlconn.Open()
+            Dim dr As SqlDataReader = sqlcmd.ExecuteReader
+            While dr.Read
+                tag.Add(dr.GetValue(0))
+            End While
+            dr.Close()
+        Finally
+            sqlconn.Close()
+            SqlConnection.ClearAllPools()
+            sqlconn.Dispose()       'Освобождение неуправляемых ресурсов
+            sqlconn = Nothing
+            sqlcmd.Dispose()        'Освобождение неуправляемых ресурсов
+            sqlcmd = Nothing
+        End Try
         Return tag.ToArray(GetType(Integer))
     End Function
     Public Function DelValues(ByVal id As Integer, ByVal begin As Date, ByVal [end] As Date) As Integer

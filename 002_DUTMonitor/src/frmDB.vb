@@ -41,7 +41,7 @@ Partial Public Class frmDB
             Return
         End If
         Dim d As New Date(node.Parent.Parent.Text, node.Parent.Name, node.Text)
-        Dim count As Integer = sql.DelValues(OBJECT_cmb.Tag, d.AddSeconds(-1), d.AddDays(1))
+        Dim count As Integer = sql.DelValues(OBJECT_cmb.Tag, d.AddMilliseconds(-3), d.AddDays(1))
         _begin = Nothing
         _end = Nothing
         node.Remove()
@@ -124,9 +124,9 @@ Partial Public Class frmDB
                 ' Year comes from the grandparent's Text, month from the parent's Name, day from
                 ' this node's Text.
                 Dim d As New Date(e.Node.Parent.Parent.Text, e.Node.Parent.Name, e.Node.Text)
-                ' Range runs from one second before midnight to the next midnight, e.g. 2014-03-05
-                ' gives 2014-03-04 23:59:59 to 2014-03-06 00:00:00.
-                FillValue(OBJECT_cmb.Tag, d.AddSeconds(-1), d.AddDays(1))
+                ' Range runs from the last datetime step (3 ms) before midnight to the next midnight,
+                ' e.g. 2014-03-05 gives 2014-03-04 23:59:59.997 to 2014-03-06 00:00:00.
+                FillValue(OBJECT_cmb.Tag, d.AddMilliseconds(-3), d.AddDays(1))
         End Select
     End Sub
 

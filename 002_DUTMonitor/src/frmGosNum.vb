@@ -27,6 +27,7 @@ Public Class frmGosNum
     End Sub
 
     Private Sub DataGridView1_RowsRemoved(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowsRemovedEventArgs) Handles DataGridView1.RowsRemoved
-        If e.RowIndex > 0 Then Debug.Print("remove - {0} gos - {1}", e.RowIndex, DataGridView1.Item(1, e.RowIndex).Value)
+        ' The removed row is gone by now, so only its index is logged.
+        If e.RowIndex > 0 Then Debug.Print("remove - {0}", e.RowIndex)
     End Sub
 End Class

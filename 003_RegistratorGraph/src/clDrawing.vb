@@ -284,6 +284,10 @@ Public Class clDrawing
 
             Me.tList.Add(CDate(values.Rows(0)("_DATE")).ToOADate, CDbl(values.Rows(0)("_TEMP")))
             datePrevios = CDate(values.Rows(0)("_DATE"))
+            ' The first row counts towards the axis ranges as every later row does.
+            level_max = CDbl(values.Rows(0)("_LEVEL"))
+            temp_max = CDbl(values.Rows(0)("_TEMP"))
+            temp_min = temp_max
 
             dist_all = CDbl(values.Rows(0)("_DIST"))
 
@@ -325,16 +329,17 @@ Public Class clDrawing
                 ' decimals.
                 Me.dList.Add(CDate(values.Rows(i)("_DATE")).ToOADate, Math.Round(dist_all / 1000, 2))
                 ' This writes the running total back into the caller's table. After the call _DIST
-                ' holds cumulative values, and the next line reads that total rather than the
-                ' row's own increment.
+                ' holds cumulative values, so the row's own increment is this total less the
+                ' previous row's.
                 values.Rows(i)("_DIST") = dist_all
 
                 '' Скорость
-                Dim xdist As Double = CDbl(values.Rows(i)("_DIST")) / 1000
+                Dim xdist As Double = (CDbl(values.Rows(i)("_DIST")) - CDbl(values.Rows(i - 1)("_DIST"))) / 1000
                 Dim diff As TimeSpan = CDate(values.Rows(i)("_DATE")).Subtract(datePrevios)
                 ' Kilometres over elapsed hours, rounded to 0.1. datePrevios is updated at the end
-                ' of each pass, so it always holds the previous row's time.
-                speed = Math.Round(xdist / diff.TotalHours, 1)
+                ' of each pass, so it always holds the previous row's time. A row with the previous
+                ' row's time keeps the previous speed.
+                If diff.TotalHours > 0 Then speed = Math.Round(xdist / diff.TotalHours, 1)
 
                 If speed > speed_max Then
                     speed_max = speed
@@ -424,6 +429,8 @@ Public Class clDrawing
             Me.cAxis.Scale.Min = 0
             Me.cAxis.Scale.Max = level_max
 
+            ' The distance curve is plotted in kilometres, so its axis is scaled in them too.
+            dist_all = dist_all / 1000
             i = 0
             While True
                 If 10 ^ i > dist_all Then
@@ -489,8 +496,8 @@ Public Class clDrawing
     Public Sub DrawMarkerSliv(ByVal value As DataTable, ByVal visible As Boolean)
         Dim levelD, levelX, timeX, timeX2, xTimeDiff, xLevelDiff, yLevelDiff As Double
         If visible = True Then
-
-            Me.ImgSlivObjs = New ArrayList
+            ' Icons of an earlier show are taken off first, so hiding removes all that are shown.
+            DrawMarkerSliv(value, False)
 
             If value.Rows.Count > 1 Then
                 ' Rows are read in pairs, where row i starts an event and row i+1 ends it. The
@@ -539,8 +546,8 @@ Public Class clDrawing
     Public Sub DrawMarkerZapravka(ByVal value As DataTable, ByVal visible As Boolean)
         Dim levelD, levelX, timeX, timeX2, xTimeDiff, xLevelDiff, yLevelDiff As Double
         If visible = True Then
-
-            Me.ImgZapravkaObjs = New ArrayList
+            ' Icons of an earlier show are taken off first, so hiding removes all that are shown.
+            DrawMarkerZapravka(value, False)
 
             If value.Rows.Count > 1 Then
                 For i = 0 To value.Rows.Count - 1 Step 2

@@ -103,6 +103,8 @@ Public Class clConvertor
                         End If
                         If comport.SendRec(51, 53, outdata, 1, indata, 1000, 2, 10) Then
 
+                        Else
+                            result = clDeviceConvertor.eInterface.Err
                         End If
                         indata(0) = 0
                         If frm.WIRE1_REZISTOR_chk.Checked Then indata(0) = 1
@@ -116,6 +118,8 @@ Public Class clConvertor
                         indata = BitConverter.GetBytes(Convert.ToUInt16(frm.nudAdressRadio.Value))
                         If comport.SendRec(51, 53, outdata, 3, indata, 1000, 2, 10) Then
 
+                        Else
+                            result = clDeviceConvertor.eInterface.Err
                         End If
                 End Select
 

@@ -463,12 +463,13 @@ Partial Public Class clDevice
                     err += 1
                 End If
                 'переключить опрос
+                ' Sent to DeviceDevice.ADRESS, which holds the new address once it is acknowledged.
                 If Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Сумматор) > -1 Then
 
                     ReDim data(0)
                     data(0) = 1
 
-                    If comport.SendRec(adress, rec, 25, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then
+                    If comport.SendRec(CType(DeviceDevice.ADRESS, Byte), rec, 25, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then
                         count += 1
                         SubUIMessage("Включить опрос датчиков....", count, count_all)
                     Else
@@ -544,7 +545,7 @@ Partial Public Class clDevice
                         count += 1
                         SubUIMessage("Включить опрос датчиков....", count, count_all)
                     Else
-                        write_koef_err += 1
+                        err += 1
                     End If
                     System.Threading.Thread.Sleep(1)
                 End If
@@ -706,17 +707,20 @@ Partial Public Class clDevice
         SqlComand.Parameters("@_GOSNUM").Value = id
         SqlComand.Parameters("@_DATE1").Value = begin
         SqlComand.Parameters("@_DATE2").Value = [end]
-        conn.Open()
-        ' Returns the number of rows deleted. This is 0 when nothing matches.
-        cnt = SqlComand.ExecuteNonQuery()
-        conn.Close()
-        ' Empties all connection pools, so no pooled connection keeps the attached database file
-        ' open after return.
-        SqlConnection.ClearAllPools()
-        conn.Dispose()
-        conn = Nothing
-        SqlComand.Dispose()
-        SqlComand = Nothing
+        Try
+            conn.Open()
+            ' Returns the number of rows deleted. This is 0 when nothing matches.
+            cnt = SqlComand.ExecuteNonQuery()
+        Finally
+            conn.Close()
+            ' Empties all connection pools, so no pooled connection keeps the attached database
+            ' file open after return, also when the delete failed.
+            SqlConnection.ClearAllPools()
+            conn.Dispose()
+            conn = Nothing
+            SqlComand.Dispose()
+            SqlComand = Nothing
+        End Try
         Return cnt
     End Function
     '------------------------------------------------
@@ -892,7 +896,7 @@ Partial Public Class clDevice
                             count += 1
                             SubUIMessage("Включить опрос датчиков....", count, count_all)
                         Else
-                            write_koef_err += 1
+                            err += 1
                         End If
                         System.Threading.Thread.Sleep(1)
                     End If
@@ -926,7 +930,7 @@ Partial Public Class clDevice
                             count += 1
                             SubUIMessage("Включить опрос датчиков....", count, count_all)
                         Else
-                            write_koef_err += 1
+                            err += 1
                         End If
                         System.Threading.Thread.Sleep(1)
                     End If
@@ -1315,9 +1319,9 @@ Partial Public Class clDevice
                 'выключаем опрос
 
                 If Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Сумматор) > -1 Then
-                    ' Channels 1..3 pass False, so polling stays off between them. Polling is
-                    ' switched back on only by the channel 0 write, which runs only in Тарировка
-                    ' mode.
+                    ' Channels 1 and 2 pass False, so polling stays off between them. Polling is
+                    ' switched back on by the channel 0 write where the device has the Тарировка
+                    ' mode, and by the channel 3 write where it has not.
                     DoWork_WriteKoef(1, False)
                     ' write_koef_err is overwritten on every DoWork_WriteKoef call, so it must be
                     ' added right after each call.
@@ -1326,7 +1330,7 @@ Partial Public Class clDevice
                     DoWork_WriteKoef(2, False)
                     err += write_koef_err
 
-                    DoWork_WriteKoef(3, False)
+                    DoWork_WriteKoef(3, Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Тарировка) = -1)
                     err += write_koef_err
                 End If
                 If Array.IndexOf(DeviceProgram.GetMainRegims, clDeviceInfo.eRegimMain.Тарировка) > -1 Then
@@ -1606,8 +1610,9 @@ Partial Public Class clDevice
         Else
             If ThreadValuesStatus = True Then
 
-                key_wait = key
+                ' The value goes first: the streaming loop reads it once it sees the command.
                 vlaue_wait = value
+                key_wait = key
             End If
         End If
     End Sub

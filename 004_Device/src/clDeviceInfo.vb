@@ -10,9 +10,9 @@ Public Class clDeviceInfo
     Public Sub New(ByVal adress As Byte, ByVal VHARD_byte As Byte)
         Clear()
         [Default]()
-        ' The name is looked up by the same byte before the Select, so a byte above 10 throws
-        ' IndexOutOfRangeException here and the Case Else branch is reached only for 0.
-        _name = sDevices(VHARD_byte)
+        ' The name is looked up by the same byte before the Select. A byte above 10 has no name
+        ' there and keeps the empty one from Clear, and the Case Else branch takes it as NONE.
+        If VHARD_byte < sDevices.Length Then _name = sDevices(VHARD_byte)
         _adress = adress
 
         Select Case VHARD_byte
@@ -1006,6 +1006,7 @@ Public Class clDeviceInfo
     ''' </summary>
     Public Sub Reset(ByVal value As Boolean)
         _btermocouple = value
+        _bsensorlen = value
 
         _bAdress = value
         _bAdressRadio = value
