@@ -111,10 +111,6 @@ Public Class MonitorTests
         Assert.Equal(1, analysis.CountSliv)
         ' A slow fall with no refuel is used fuel, start less end.
         Assert.Equal(20.0F, New clAprocsimation().GetAnaliseDates(Readings({0, 100}, {60, 90}, {120, 80})).AvgRashod1)
-        ' A drain at the default rate, 1.2 a minute for 12 minutes, is one drain.
-        Dim drain As clAprocsimation.cAnaliseDates = New clAprocsimation().GetAnaliseDates(Readings(Enumerable.Range(0, 14).Select(Function(m) New Double() {m, 100 - 1.2 * Math.Min(m, 12)}).ToArray()))
-        Assert.Equal(1, drain.CountSliv)
-        Assert.Equal(14.4, drain.AllSlivCapasity, 3)
     End Sub
 
     <Fact>

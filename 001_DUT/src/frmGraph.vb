@@ -503,10 +503,15 @@ Public Class frmGraph
   Private Sub OpenCurrentComm_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles OpenCurrentComm.Click
     If _device IsNot Nothing Then
       ' The port is opened only when it is closed, so a second click does nothing.
+      ' A port that is busy or absent is reported instead.
       If Not _device.comport.Port.IsOpen Then
-        _device.comport.Port.Open()
-        _device.comport.EnableEventReceived = True
-        MessageBox.Show("СОМ Порт открыт!", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Try
+          _device.comport.Port.Open()
+          _device.comport.EnableEventReceived = True
+          MessageBox.Show("СОМ Порт открыт!", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Catch ex As Exception
+          MessageBox.Show(ex.Message, My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
       End If
     End If
   End Sub
