@@ -224,17 +224,17 @@ Partial Public Class frmMain
           KOEFTRACK_nud.Value = .KOEFTRACK
         End If
 
+        ' The recorder checkbox follows the device's extra modes; the "none" mode below turns it off.
+        REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
         ' Case Else also covers RegimTarirovka_4_20, which is the mode NONE_RB writes.
         Select Case .REGIMMAIN
           Case clDeviceInfo.eRegimMain.Сумматор
             SUMMATOR_RB.Checked = True
-            REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
             lblRPInfo.Text = txtSummator
             SetFonStyleEnable(tpTarirovka)
             SetFonStyleEnable(tpSummator)
           Case clDeviceInfo.eRegimMain.Тарировка
             TARIROVKA_RB.Checked = True
-            REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
             lblRPInfo.Text = txtTaririvka
             SetFonStyleEnable(tpTarirovka)
             SetFonStyleDisable(tpSummator)
