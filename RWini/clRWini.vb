@@ -163,7 +163,7 @@ Public Class clRWini
         Dim RetStr As String
         Dim reallyString As String
 
-        RetStr = ReadINIKey(SectionName, KeyName.ToString(), PresetPath)
+        RetStr = ReadINIKey(SectionName, KeyName, PresetPath)
         reallyString = Nothing
         ' Keeps only the characters before the first null, e.g. "COM3" & Chr(0) gives "COM3". An
         ' empty read, or one that starts with a null, returns Nothing rather than an empty string.
