@@ -34,9 +34,7 @@ Public Class clLog
             cnt_line_rw = 0
             cnt_idx_filename_rw += 1
             mFileName = "rw" + cnt_idx_filename_rw.ToString() + ".log"
-            Dim v As FileStream = File.Create(mPath + mFileName)
-            v.Close()
-            v = Nothing
+            File.Create(mPath + mFileName).Close()
         End If
     End Sub
 
@@ -46,9 +44,7 @@ Public Class clLog
             cnt_line_f = 0
             cnt_idx_filename_f += 1
             mFileNameF = "f" + cnt_idx_filename_f.ToString() + ".log"
-            Dim v As FileStream = File.Create(mPath + mFileNameF)
-            v.Close()
-            v = Nothing
+            File.Create(mPath + mFileNameF).Close()
         End If
     End Sub
 
@@ -67,7 +63,6 @@ Public Class clLog
 
 
     Public Sub New()
-        Dim fs As FileStream
         Try
             ' Every .log file in the application folder is removed, not only this class's files. A
             ' failure is only shown, and construction continues.
@@ -81,11 +76,8 @@ Public Class clLog
             MessageBox.Show(ex.Message, "LOG", System.Windows.Forms.MessageBoxButtons.OK, System.Windows.Forms.MessageBoxIcon.Error)
         End Try
 
-        fs = File.Create(mPath + mFileName)
-        fs.Close()
-        fs = File.Create(mPath + mFileNameF)
-        fs.Close()
-        fs = Nothing
+        File.Create(mPath + mFileName).Close()
+        File.Create(mPath + mFileNameF).Close()
         cnt_line_rw = 0
         cnt_idx_filename_rw = 0
 
