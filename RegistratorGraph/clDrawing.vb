@@ -35,10 +35,10 @@ Public Class clDrawing
     ''' reads the name as it is). Image.FromFile throws if the file is missing and keeps the file
     ''' locked while the image lives.
     ''' </summary>
-    Private ImageSliv As Image = image.fromfile(IO.Path.Combine(My.Application.Info.DirectoryPath, "efuel_out.bmp"))
+    Private ImageSliv As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "efuel_out.bmp"))
 
     Private ImgZapravkaObjs As ArrayList = New ArrayList
-    Private ImageZapravka As Image = image.fromfile(IO.Path.Combine(My.Application.Info.DirectoryPath, "efuel_in.bmp"))
+    Private ImageZapravka As Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, "efuel_in.bmp"))
 
     Private ArrowObjsList As ArrayList = New ArrayList
     Private TextObjsList As ArrayList = New ArrayList
@@ -53,9 +53,9 @@ Public Class clDrawing
         cAxis = pane.YAxis
         With cAxis
             .Title.Text = "Объем топлива, л"
-            .Scale.FontSpec.fontColor = Color.Green
-            .Title.FontSpec.fontColor = Color.Green
-            .Title.FontSpec.size = 8
+            .Scale.FontSpec.FontColor = Color.Green
+            .Title.FontSpec.FontColor = Color.Green
+            .Title.FontSpec.Size = 8
             .Color = Color.Green
             .MajorTic.IsInside = False
             .MinorTic.IsInside = False
@@ -121,8 +121,8 @@ Public Class clDrawing
         With sAxis
             .IsVisible = True
             .Title.FontSpec.Size = 8
-            .Scale.FontSpec.fontColor = Color.DarkOrange
-            .Title.FontSpec.fontColor = Color.DarkOrange
+            .Scale.FontSpec.FontColor = Color.DarkOrange
+            .Title.FontSpec.FontColor = Color.DarkOrange
             .MajorTic.IsInside = False
             .MinorTic.IsInside = False
             .MajorTic.IsOpposite = False
@@ -151,8 +151,8 @@ Public Class clDrawing
         With tAxis
             .Title.Text = "Температура, °С"
             .Title.FontSpec.Size = 8
-            .Scale.FontSpec.fontColor = Color.Red
-            .Title.FontSpec.fontColor = Color.Red
+            .Scale.FontSpec.FontColor = Color.Red
+            .Title.FontSpec.FontColor = Color.Red
             .MajorTic.IsOpposite = False
             .MinorTic.IsOpposite = False
             .MajorGrid.IsZeroLine = False
@@ -176,8 +176,8 @@ Public Class clDrawing
         With vAxis
             .Title.Text = "Скорость, км/ч"
             .IsVisible = True
-            .Scale.FontSpec.fontColor = Color.Blue
-            .Title.FontSpec.fontColor = Color.Blue
+            .Scale.FontSpec.FontColor = Color.Blue
+            .Title.FontSpec.FontColor = Color.Blue
             .Title.FontSpec.Size = 8
             .MajorTic.IsOpposite = False
             .MinorTic.IsOpposite = False
@@ -256,7 +256,7 @@ Public Class clDrawing
             Dim i As Integer
             Dim status As Object
             Dim temp, temp_max, temp_min As Double
-            Dim datePrevios As Date
+            Dim datePrevious As Date
             Dim speed, speed_max As Double
 
             level = 0
@@ -283,7 +283,7 @@ Public Class clDrawing
             Me.cList.Add(CDate(values.Rows(0)("_DATE")).ToOADate, CDbl(values.Rows(0)("_LEVEL")))
 
             Me.tList.Add(CDate(values.Rows(0)("_DATE")).ToOADate, CDbl(values.Rows(0)("_TEMP")))
-            datePrevios = CDate(values.Rows(0)("_DATE"))
+            datePrevious = CDate(values.Rows(0)("_DATE"))
             ' The first row counts towards the axis ranges as every later row does.
             level_max = CDbl(values.Rows(0)("_LEVEL"))
             temp_max = CDbl(values.Rows(0)("_TEMP"))
@@ -335,8 +335,8 @@ Public Class clDrawing
 
                 '' Скорость
                 Dim xdist As Double = (CDbl(values.Rows(i)("_DIST")) - CDbl(values.Rows(i - 1)("_DIST"))) / 1000
-                Dim diff As TimeSpan = CDate(values.Rows(i)("_DATE")).Subtract(datePrevios)
-                ' Kilometres over elapsed hours, rounded to 0.1. datePrevios is updated at the end
+                Dim diff As TimeSpan = CDate(values.Rows(i)("_DATE")).Subtract(datePrevious)
+                ' Kilometres over elapsed hours, rounded to 0.1. datePrevious is updated at the end
                 ' of each pass, so it always holds the previous row's time. A row with the previous
                 ' row's time keeps the previous speed.
                 If diff.TotalHours > 0 Then speed = Math.Round(xdist / diff.TotalHours, 1)
@@ -349,7 +349,7 @@ Public Class clDrawing
 
                 Me.vList.Add(CDate(values.Rows(i)("_DATE")).ToOADate, speed)
 
-                datePrevios = CDate(values.Rows(i)("_DATE"))
+                datePrevious = CDate(values.Rows(i)("_DATE"))
             Next
 
             ' Row 0 has no earlier reading to measure an interval from, so it copies row 1's
@@ -527,10 +527,10 @@ Public Class clDrawing
                     ' The icon is 1.36 times its bitmap size in axis units. Its position is raised
                     ' by that height above the drain reading, whereas the refuel icon is placed at
                     ' the reading itself.
-                    Dim txet As New ImageObj(ImageSliv, timeX, levelX + 1.36 * (ImageSliv.Height * yLevelDiff), 1.36 * (ImageSliv.Width * xLevelDiff), 1.36 * (ImageSliv.Height * yLevelDiff))
-                    Me.pane.GraphObjList.Add(txet)
+                    Dim marker As New ImageObj(ImageSliv, timeX, levelX + 1.36 * (ImageSliv.Height * yLevelDiff), 1.36 * (ImageSliv.Width * xLevelDiff), 1.36 * (ImageSliv.Height * yLevelDiff))
+                    Me.pane.GraphObjList.Add(marker)
 
-                    Me.ImgSlivObjs.Add(txet)
+                    Me.ImgSlivObjs.Add(marker)
                 Next
             End If
         Else
@@ -569,10 +569,10 @@ Public Class clDrawing
                     yLevelDiff /= HeightPix
                     xLevelDiff /= WidthPix
 
-                    Dim txet As New ImageObj(ImageZapravka, timeX, levelX, 1.36 * (ImageZapravka.Width * xLevelDiff), 1.36 * (ImageZapravka.Height * yLevelDiff))
-                    Me.pane.GraphObjList.Add(txet)
+                    Dim marker As New ImageObj(ImageZapravka, timeX, levelX, 1.36 * (ImageZapravka.Width * xLevelDiff), 1.36 * (ImageZapravka.Height * yLevelDiff))
+                    Me.pane.GraphObjList.Add(marker)
 
-                    Me.ImgZapravkaObjs.Add(txet)
+                    Me.ImgZapravkaObjs.Add(marker)
                 Next
             End If
         Else
@@ -586,32 +586,32 @@ Public Class clDrawing
 
     Public Sub DrawArrow(ByVal x As Double, ByVal y As Double)
         Dim arrowObj As ArrowObj
-        Dim txet As TextObj
+        Dim textObj As TextObj
         ' Only one arrow and label are kept on the pane, so those from the previous call are
         ' removed first.
         For Each arrowObj In Me.ArrowObjsList
             Me.pane.GraphObjList.Remove(arrowObj)
         Next
         Me.ArrowObjsList.Clear()
-        For Each txet In Me.TextObjsList
-            Me.pane.GraphObjList.Remove(txet)
+        For Each textObj In Me.TextObjsList
+            Me.pane.GraphObjList.Remove(textObj)
         Next
         Me.TextObjsList.Clear()
         arrowObj = New ArrowObj(Color.Black, 10, x, 9.9, x, 10)
         ArrowObjsList.Add(arrowObj)
 
         ' The label shows y to two decimals with the litre suffix.
-        txet = New TextObj((Math.Round(y, 2)).ToString + "л", x, 1.0)
-        With txet
-            .FontSpec.border.IsVisible = False
+        textObj = New TextObj((Math.Round(y, 2)).ToString + "л", x, 1.0)
+        With textObj
+            .FontSpec.Border.IsVisible = False
             .FontSpec.Size = 8
             .FontSpec.FontColor = Color.Blue
         End With
 
-        TextObjsList.Add(txet)
+        TextObjsList.Add(textObj)
 
         Me.pane.GraphObjList.Add(arrowObj)
-        Me.pane.GraphObjList.Add(txet)
+        Me.pane.GraphObjList.Add(textObj)
 
 
         Me.zgc.Invalidate()
