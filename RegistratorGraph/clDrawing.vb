@@ -476,15 +476,12 @@ Public Class clDrawing
 
     Public Sub DrawingAproxim(ByVal values As DataTable)
         Dim i As Integer
-        Dim dPrev As Date
         If values.Rows.Count > 1 Then
             ' Топливо
             Me.cListA.Clear()
             Me.cListA.Add(CDate(values.Rows(0)("_DATE")).ToOADate, CDbl(values.Rows(0)("_LEVEL")))
-            dPrev = CDate(values.Rows(0)("_DATE"))
             For i = 1 To values.Rows.Count - 1
                 Me.cListA.Add(CDate(values.Rows(i)("_DATE")).ToOADate, CDbl(values.Rows(i)("_LEVEL")))
-                dPrev = CDate(values.Rows(i)("_DATE"))
 
             Next
 
