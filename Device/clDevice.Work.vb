@@ -46,7 +46,7 @@ Partial Public Class clDevice
         New Register(Function(d) d.CENTRONIX_OM_INTERVAL, Sub(d, v) d.CENTRONIX_OM_INTERVAL(False) = v, Function(d) d.IsChangeCentronixOMInterval),
         New Register(Function(d) d.F_OUT_MIN, Sub(d, v) d.F_OUT_MIN(False) = v, Function(d) d.IsChangeFOutMin),
         New Register(Function(d) d.F_OUT_MAX, Sub(d, v) d.F_OUT_MAX(False) = v, Function(d) d.IsChangeFOutMax),
-        New Register(Function(d) d.ANALOG_DAIPAZON, Sub(d, v) d.ANALOG_DAIPAZON(False) = v, Function(d) d.IsChangeANALOG_DAIPAZON),
+        New Register(Function(d) d.ANALOG_DIAPAZON, Sub(d, v) d.ANALOG_DIAPAZON(False) = v, Function(d) d.IsChangeANALOG_DIAPAZON),
         New Register(Function(d) d.RS232_BAUDRATE, Sub(d, v) d.RS232_BAUDRATE(False) = v, Function(d) d.IsChangeRS232_BAUDRATE),
         New Register(Function(d) d.RS232_PARITY, Sub(d, v) d.RS232_PARITY(False) = v, Function(d) d.IsChangeRS232_PARITY),
         New Register(Function(d) d.R_PULL_UP, Sub(d, v) d.R_PULL_UP(False) = v, Function(d) d.IsChangePullUpR),

@@ -248,7 +248,7 @@ Public Class clDeviceInfo
         End Get
     End Property
 
-    Public Property ANALOG_DAIPAZON(Optional ByVal isChange As Boolean = True) As Integer
+    Public Property ANALOG_DIAPAZON(Optional ByVal isChange As Boolean = True) As Integer
         Get
             Return _analog_diapazon
         End Get
@@ -263,7 +263,7 @@ Public Class clDeviceInfo
             End If
         End Set
     End Property
-    Public ReadOnly Property IsChangeANALOG_DAIPAZON() As Boolean
+    Public ReadOnly Property IsChangeANALOG_DIAPAZON() As Boolean
         Get
             Return _banalog_diapazon
         End Get
@@ -1217,7 +1217,7 @@ Public Class clDeviceInfo
                 Case "ADRESS OUT DEVICE3" : ADRESS_OUT_DEVICE(2) = v
                 Case "F_OUT_MIN" : F_OUT_MIN = v
                 Case "F_OUT_MAX" : F_OUT_MAX = v
-                Case "ANALOG_DIAPAZON" : ANALOG_DAIPAZON = v
+                Case "ANALOG_DIAPAZON" : ANALOG_DIAPAZON = v
                 Case "RS232_BAUDRATE" : RS232_BAUDRATE = v
                 Case "RS232_PARITY" : RS232_PARITY = v
                 Case "R_PULL_UP" : R_PULL_UP = v

@@ -348,11 +348,11 @@ Partial Public Class frmMain
 
       F_HIGH_NUD.Value = device.DeviceDevice.F_OUT_MAX()
 
-      If 0 = device.DeviceDevice.ANALOG_DAIPAZON Then
+      If 0 = device.DeviceDevice.ANALOG_DIAPAZON Then
         ANALOG_DAIPAZON1_RB.Checked = True
       End If
 
-      If 1 = device.DeviceDevice.ANALOG_DAIPAZON Then
+      If 1 = device.DeviceDevice.ANALOG_DIAPAZON Then
         ANALOG_DAIPAZON2_RB.Checked = True
       End If
 

@@ -469,8 +469,8 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub ANALOG_DAIPAZON1_RB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ANALOG_DAIPAZON1_RB.CheckedChanged, ANALOG_DAIPAZON1_RB.Click, ANALOG_DAIPAZON2_RB.CheckedChanged, ANALOG_DAIPAZON2_RB.Click
         If device IsNot Nothing Then
-            If ANALOG_DAIPAZON1_RB.Checked Then device.DeviceProgram.ANALOG_DAIPAZON(True) = 0
-            If ANALOG_DAIPAZON2_RB.Checked Then device.DeviceProgram.ANALOG_DAIPAZON(True) = 1
+            If ANALOG_DAIPAZON1_RB.Checked Then device.DeviceProgram.ANALOG_DIAPAZON(True) = 0
+            If ANALOG_DAIPAZON2_RB.Checked Then device.DeviceProgram.ANALOG_DIAPAZON(True) = 1
         End If
     End Sub
 

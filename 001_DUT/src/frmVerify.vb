@@ -6,7 +6,7 @@ Imports Device
 Public Class frmVerify
     Inherits System.Windows.Forms.Form
 
-    Private Shared ReadOnly Settings() As String = {"ADRESS", "REGIMMAIN", "REGIMDOP", "SENSORCOUNT", "SENSORLEN", "DELTAT", "TIZM", "KOEFTRACK", "WIRE1REZISTOR", "OUTINTERFACE", "DIAPPAZON_OUT_DATA", "CENTRONIX_MD", "CENTRONIX_OM", "CENTRONIX_MD_INTERVAL", "CENTRONIX_OM_INTERVAL", "F_OUT_MIN", "F_OUT_MAX", "ANALOG_DAIPAZON", "RS232_BAUDRATE", "RS232_PARITY", "R_PULL_UP", "TERMOCOUPLE", "ADRESSRADIO"}
+    Private Shared ReadOnly Settings() As String = {"ADRESS", "REGIMMAIN", "REGIMDOP", "SENSORCOUNT", "SENSORLEN", "DELTAT", "TIZM", "KOEFTRACK", "WIRE1REZISTOR", "OUTINTERFACE", "DIAPPAZON_OUT_DATA", "CENTRONIX_MD", "CENTRONIX_OM", "CENTRONIX_MD_INTERVAL", "CENTRONIX_OM_INTERVAL", "F_OUT_MIN", "F_OUT_MAX", "ANALOG_DIAPAZON", "RS232_BAUDRATE", "RS232_PARITY", "R_PULL_UP", "TERMOCOUPLE", "ADRESSRADIO"}
     Friend ReadOnly List As New ListView With {.Dock = DockStyle.Fill, .View = View.Details, .FullRowSelect = True}
     ''' <summary>
     ''' How many settings differ.
