@@ -686,7 +686,7 @@ Partial Public Class clDevice
     Private Sub DeviceInfo_ValueChanged(ByVal val As Boolean) Handles DeviceProgram.ValueChanged
         RaiseEvent EventValueChanged(val)
     End Sub
-    Private Sub UIPrigressBarStyle(ByVal obj As Object)
+    Private Sub UIProgressBarStyle(ByVal obj As Object)
         RaiseEvent EventChangeStyleProgressBar(CType(obj, ProgressBarStyle))
     End Sub
     Public Function DelValues(ByVal id As Integer, ByVal begin As DateTime, ByVal [end] As DateTime) As Integer
@@ -1127,10 +1127,10 @@ Partial Public Class clDevice
                             Case eCMD.TrackKoef : DoWork_TrackKalibrovka()
 
                             Case eCMD.WriteKoefOnly
-                                If vlaue_wait Is Nothing Then
+                                If value_wait Is Nothing Then
                                     DoWork_WriteAllKoef()
                                 Else
-                                    DoWork_WriteOneKoef(vlaue_wait)
+                                    DoWork_WriteOneKoef(value_wait)
                                 End If
 
                             Case eCMD.SetRS232Options : DoWork_SetParamRS232()
@@ -1176,10 +1176,10 @@ Partial Public Class clDevice
                                 Case eCMD.TrackKoef : DoWork_TrackKalibrovka()
 
                                 Case eCMD.WriteKoefOnly
-                                    If vlaue_wait Is Nothing Then
+                                    If value_wait Is Nothing Then
                                         DoWork_WriteAllKoef()
                                     Else
-                                        DoWork_WriteOneKoef(vlaue_wait)
+                                        DoWork_WriteOneKoef(value_wait)
                                     End If
 
                                 Case eCMD.SetRS232Options : DoWork_SetParamRS232()
@@ -1611,14 +1611,14 @@ Partial Public Class clDevice
             If ThreadValuesStatus = True Then
 
                 ' The value goes first: the streaming loop reads it once it sees the command.
-                vlaue_wait = value
+                value_wait = value
                 key_wait = key
             End If
         End If
     End Sub
 
     Private key_wait As eCMD = eCMD.nop
-    Private vlaue_wait As Object = Nothing
+    Private value_wait As Object = Nothing
     Public Enum eCMD
         DetectDevice = 0
         ReadAll
@@ -1721,7 +1721,7 @@ Partial Public Class clDevice
     Private Delegate Sub delegatUIValuesEvent()
     'событие окончания транзакции
     Public Event EventSendRec_Finish(ByVal value As Boolean)
-    Private Sub UIVEventSenedRec_Finish(ByVal value As Boolean)
+    Private Sub UIEventSendRec_Finish(ByVal value As Boolean)
         RaiseEvent EventSendRec_Finish(value)
     End Sub
     Private Sub comport_SendRec_Finish(ByVal value As Boolean) Handles comport.SendRec_Finish
@@ -1735,7 +1735,7 @@ Partial Public Class clDevice
             If mParent.IsHandleCreated Then
                 If mParent.IsDisposed = False Then
                     Try
-                        mParent.Invoke(New delegatUIEventSendRec_Finish(AddressOf UIVEventSenedRec_Finish), value)
+                        mParent.Invoke(New delegatUIEventSendRec_Finish(AddressOf UIEventSendRec_Finish), value)
                     Catch ex As Exception
                     End Try
                 End If
