@@ -141,7 +141,7 @@ Public Class clConvertor
         If Not Me.disposedValue Then
             If disposing Then
 
-                If (Not (frm) Is Nothing) Then
+                If frm IsNot Nothing Then
                     frm.Dispose()
                     frm = Nothing
                 End If

@@ -263,7 +263,6 @@ Partial Public Class clDevice
         Dim br As Integer
         Dim counter As Integer = 0
         Dim countall As Integer
-        Dim str As String = ""
         Dim MessageBoxRezult As DialogResult = DialogResult.None
         Dim ports() As String
         Dim port As String
@@ -302,7 +301,6 @@ Partial Public Class clDevice
                         End If
 
                         Me.serial.Open()
-                        str = ""
 
                         OutInterface = converter.FindConvertor
 
@@ -690,9 +688,6 @@ Partial Public Class clDevice
         RaiseEvent EventChangeStyleProgressBar(CType(obj, ProgressBarStyle))
     End Sub
     Public Function DelValues(ByVal id As Integer, ByVal begin As DateTime, ByVal [end] As DateTime) As Integer
-        Dim utime As DateTime = Now
-
-        Dim all As New ArrayList  'значения
         Dim cnt As Integer
 
         ' Attaches the file at BAZA_PATH through the CONNECTION_STRING setting (by default a local
@@ -1093,8 +1088,6 @@ Partial Public Class clDevice
                                     With DeviceProgram
                                         .STATUS(i + 1, False) = 0
                                         .LEVEL(i + 1, False) = 0
-                                        Dim litr As Double = 0
-                                        Dim linear As Double = 0
                                         .CURRENT(i + 1, False) = 0
                                         .TEMP(i + 1, False) = 0
                                     End With
