@@ -30,9 +30,9 @@ Partial Class frmConfigConvertor
         Me.nudAdressRadio = New System.Windows.Forms.NumericUpDown
         Me.rbRadio = New System.Windows.Forms.RadioButton
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.Button1 = New System.Windows.Forms.Button
+        Me.btnOk = New System.Windows.Forms.Button
         Me.WIRE1_REZISTOR_chk = New System.Windows.Forms.CheckBox
-        Me.Button2 = New System.Windows.Forms.Button
+        Me.btnCancel = New System.Windows.Forms.Button
         CType(Me.nudAdressRadio, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
@@ -117,15 +117,15 @@ Partial Class frmConfigConvertor
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Интерфейс подключенных датчиков"
         '
-        'Button1
+        'btnOk
         '
-        Me.Button1.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.Button1.Location = New System.Drawing.Point(190, 244)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(75, 23)
-        Me.Button1.TabIndex = 7
-        Me.Button1.Text = "OK"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnOk.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.btnOk.Location = New System.Drawing.Point(190, 244)
+        Me.btnOk.Name = "btnOk"
+        Me.btnOk.Size = New System.Drawing.Size(75, 23)
+        Me.btnOk.TabIndex = 7
+        Me.btnOk.Text = "OK"
+        Me.btnOk.UseVisualStyleBackColor = True
         '
         'WIRE1_REZISTOR_chk
         '
@@ -136,25 +136,25 @@ Partial Class frmConfigConvertor
         Me.WIRE1_REZISTOR_chk.Text = "Включить подтягивающий резистор на шине 1-Wire"
         Me.WIRE1_REZISTOR_chk.UseVisualStyleBackColor = True
         '
-        'Button2
+        'btnCancel
         '
-        Me.Button2.Location = New System.Drawing.Point(109, 244)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(75, 23)
-        Me.Button2.TabIndex = 6
-        Me.Button2.Text = "Отмена"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.btnCancel.Location = New System.Drawing.Point(109, 244)
+        Me.btnCancel.Name = "btnCancel"
+        Me.btnCancel.Size = New System.Drawing.Size(75, 23)
+        Me.btnCancel.TabIndex = 6
+        Me.btnCancel.Text = "Отмена"
+        Me.btnCancel.UseVisualStyleBackColor = True
         '
         'frmConfigConvertor
         '
-        Me.AcceptButton = Me.Button1
+        Me.AcceptButton = Me.btnOk
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(281, 276)
         Me.ControlBox = False
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.WIRE1_REZISTOR_chk)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnOk)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.nudAdressRadio)
         Me.Controls.Add(Me.lblType)
@@ -180,7 +180,7 @@ Partial Class frmConfigConvertor
     Friend WithEvents nudAdressRadio As System.Windows.Forms.NumericUpDown
     Friend WithEvents rbRadio As System.Windows.Forms.RadioButton
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnOk As System.Windows.Forms.Button
     Friend WithEvents WIRE1_REZISTOR_chk As System.Windows.Forms.CheckBox
-    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
 End Class

@@ -45,7 +45,7 @@ Public Class frmConfigConvertor
     ''' <summary>
     ''' With no control box, OK and Cancel are the only ways to close the dialog.
     ''' </summary>
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
+    Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
@@ -68,7 +68,7 @@ Public Class frmConfigConvertor
 
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
+    Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
         Me.DialogResult = DialogResult.Cancel
         Me.Close()
     End Sub

@@ -151,7 +151,7 @@ Public Class DutTests
             rig.Host.AnswerDialog(Of Device.frmConfigConvertor)(Sub(f)
                                                                      Assert.Equal("USB-1 wire", f.lblType.Text)
                                                                      f.rb1_Wire.Checked = True
-                                                                     f.Button1.PerformClick()
+                                                                     f.btnOk.PerformClick()
                                                                  End Sub)
             rig.Connected()
             Assert.Equal("1-Wire", rig.Main.tsInterface.Text)
