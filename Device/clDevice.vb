@@ -520,8 +520,8 @@ Partial Public Class clDevice
                 If Me.serial.IsOpen = False Then Me.serial.Open()
                 ' Command 41 is sent only when Регистратор is among the extra modes. Without it
                 ' nothing is sent, err stays 0, and the result is OK.
-                For Each d As clDeviceInfo.eRigimDop In DeviceProgram.GetDopRegims
-                    If d = clDeviceInfo.eRigimDop.Регистратор Then
+                For Each d As clDeviceInfo.eRegimDop In DeviceProgram.GetDopRegims
+                    If d = clDeviceInfo.eRegimDop.Регистратор Then
                         ReDim data(0)
                         data(0) = 0
                         If comport.SendRec(adress, rec, 41, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then
@@ -603,8 +603,8 @@ Partial Public Class clDevice
                 SubUIMessage("Запись текущего времени....", count, count_all)
                 If Me.serial.IsOpen = False Then Me.serial.Open()
 
-                For Each d As clDeviceInfo.eRigimDop In DeviceProgram.GetDopRegims
-                    If d = clDeviceInfo.eRigimDop.Регистратор Then
+                For Each d As clDeviceInfo.eRegimDop In DeviceProgram.GetDopRegims
+                    If d = clDeviceInfo.eRegimDop.Регистратор Then
 
                         ' Six bytes: hour, minute, second, day, month, year - 2000. Only years
                         ' 2000..2255 fit a byte. Outside that range the Byte conversion throws,
@@ -832,8 +832,8 @@ Partial Public Class clDevice
                     count += 1
                     SubUIMessage("Остановить калибровку....", count, count_all)
                     If Me.serial.IsOpen = False Then Me.serial.Open()
-                    For Each d As clDeviceInfo.eRigimDop In DeviceProgram.GetDopRegims
-                        If d = clDeviceInfo.eRigimDop.Регистратор Then
+                    For Each d As clDeviceInfo.eRegimDop In DeviceProgram.GetDopRegims
+                        If d = clDeviceInfo.eRegimDop.Регистратор Then
                             If comport.SendRec(adress, rec, 35, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then
                                 count += 1
                                 SubUIMessage("Калибровка остановлена.", count_all, count_all)
@@ -901,8 +901,8 @@ Partial Public Class clDevice
                     SubUIMessage("Начать калибовку....", count, count_all)
                     If Me.serial.IsOpen = False Then Me.serial.Open()
 
-                    For Each d As clDeviceInfo.eRigimDop In DeviceProgram.GetDopRegims
-                        If d = clDeviceInfo.eRigimDop.Регистратор Then
+                    For Each d As clDeviceInfo.eRegimDop In DeviceProgram.GetDopRegims
+                        If d = clDeviceInfo.eRegimDop.Регистратор Then
                             If comport.SendRec(adress, rec, 33, data, _rw.DELAY_GLOBAL, 2, _find_ff, _rw.DELAY_BETEEEN) Then
                                 count += 1
                                 SubUIMessage("Калибровка начата.", count_all, count_all)

@@ -19,56 +19,56 @@ Public Class clDeviceInfo
             Case eDevices.Вектор_Т
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ}
                 _mfunction = New eFunction() {eFunction.Частотный_Выход}
-                _dregims = New eRigimDop() {eRigimDop.Отключен}
+                _dregims = New eRegimDop() {eRegimDop.Отключен}
                 _typedevice = eDevices.Вектор_Т
             Case eDevices.Вектор_Т_W
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
                 _mfunction = New eFunction() {eFunction.Частотный_Выход, eFunction.Wire1}
-                _dregims = New eRigimDop() {eRigimDop.Отключен}
+                _dregims = New eRegimDop() {eRegimDop.Отключен}
                 _typedevice = eDevices.Вектор_Т_W
             Case eDevices.Вектор_Т_232_W
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
                 _mfunction = New eFunction() {eFunction.Wire1, eFunction.RS232}
-                _dregims = New eRigimDop() {eRigimDop.Отключен}
+                _dregims = New eRegimDop() {eRegimDop.Отключен}
                 _typedevice = eDevices.Вектор_Т_232_W
             Case eDevices.Вектор_Т_485_W
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
                 _mfunction = New eFunction() {eFunction.Wire1, eFunction.RS485}
-                _dregims = New eRigimDop() {eRigimDop.Отключен}
+                _dregims = New eRegimDop() {eRegimDop.Отключен}
                 _typedevice = eDevices.Вектор_Т_485_W
             Case eDevices.Вектор_Р_232
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка}
                 _mfunction = New eFunction() {eFunction.RS232}
-                _dregims = New eRigimDop() {eRigimDop.Отключен, eRigimDop.Регистратор}
+                _dregims = New eRegimDop() {eRegimDop.Отключен, eRegimDop.Регистратор}
                 _typedevice = eDevices.Вектор_Р_232
             Case eDevices.Вектор_Р_232Р
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка}
                 _mfunction = New eFunction() {eFunction.RS232, eFunction.Радиотрансивер}
-                _dregims = New eRigimDop() {eRigimDop.Отключен, eRigimDop.Регистратор}
+                _dregims = New eRegimDop() {eRegimDop.Отключен, eRegimDop.Регистратор}
                 _typedevice = eDevices.Вектор_Р_232Р
             Case eDevices.Вектор_Р_485
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
                 _mfunction = New eFunction() {eFunction.RS485}
-                _dregims = New eRigimDop() {eRigimDop.Отключен, eRigimDop.Регистратор}
+                _dregims = New eRegimDop() {eRegimDop.Отключен, eRegimDop.Регистратор}
                 _typedevice = eDevices.Вектор_Р_485
             Case eDevices.Вектор_Р_485Р
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
                 _mfunction = New eFunction() {eFunction.RS485, eFunction.Радиотрансивер}
-                _dregims = New eRigimDop() {eRigimDop.Отключен, eRigimDop.Регистратор}
+                _dregims = New eRegimDop() {eRegimDop.Отключен, eRegimDop.Регистратор}
                 _typedevice = eDevices.Вектор_Р_485Р
             Case eDevices.Вектор_ТA_5W
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
                 _mfunction = New eFunction() {eFunction.Wire1, eFunction.Аналоговый_Выход_Не_Управляемый}
-                _dregims = New eRigimDop() {eRigimDop.Отключен}
+                _dregims = New eRegimDop() {eRegimDop.Отключен}
                 _typedevice = eDevices.Вектор_ТA_5W
             Case eDevices.Вектор_ТA_10W
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
                 _mfunction = New eFunction() {eFunction.Wire1, eFunction.Аналоговый_Выход_Управляемый}
-                _dregims = New eRigimDop() {eRigimDop.Отключен}
+                _dregims = New eRegimDop() {eRegimDop.Отключен}
                 _typedevice = eDevices.Вектор_ТA_10W
             Case Else
                 _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
-                _dregims = New eRigimDop() {eRigimDop.Отключен, eRigimDop.Регистратор}
+                _dregims = New eRegimDop() {eRegimDop.Отключен, eRegimDop.Регистратор}
                 _mfunction = New eFunction() {eFunction.Отключены, eFunction.Частотный_Выход, eFunction.RS232, eFunction.RS485, eFunction.Wire1, eFunction.Радиотрансивер}
                 _typedevice = eDevices.NONE
         End Select
@@ -84,7 +84,7 @@ Public Class clDeviceInfo
         [Default]()
 
         _mregims = New eRegimMain() {eRegimMain.Отключен, eRegimMain.ДУТ, eRegimMain.Тарировка, eRegimMain.Сумматор}
-        _dregims = New eRigimDop() {eRigimDop.Отключен, eRigimDop.Регистратор}
+        _dregims = New eRegimDop() {eRegimDop.Отключен, eRegimDop.Регистратор}
         _mfunction = New eFunction() {eFunction.Отключены, eFunction.Частотный_Выход, eFunction.RS232, eFunction.RS485, eFunction.Wire1, eFunction.Радиотрансивер}
         _typedevice = eDevices.NONE
 
@@ -98,7 +98,7 @@ Public Class clDeviceInfo
         _name = ""
         _firmware = ""
         _mregims = New eRegimMain() {eRegimMain.Отключен}
-        _dregims = New eRigimDop() {eRigimDop.Отключен}
+        _dregims = New eRegimDop() {eRegimDop.Отключен}
         _mfunction = New eFunction() {eFunction.Отключены}
         _typedevice = eDevices.NONE
     End Sub
@@ -137,7 +137,7 @@ Public Class clDeviceInfo
         End Get
     End Property
 
-    Public ReadOnly Property GetDopRegims() As eRigimDop()
+    Public ReadOnly Property GetDopRegims() As eRegimDop()
         Get
             Return _dregims
         End Get
@@ -603,11 +603,11 @@ Public Class clDeviceInfo
         End Get
     End Property
 
-    Public Property REGIMDOP(Optional ByVal isChange As Boolean = True) As eRigimDop
+    Public Property REGIMDOP(Optional ByVal isChange As Boolean = True) As eRegimDop
         Get
             Return _regimdop
         End Get
-        Set(ByVal value As eRigimDop)
+        Set(ByVal value As eRegimDop)
             If value <> _regimdop Then
                 _regimdop = value
                 If isChange = True Then
@@ -1358,7 +1358,7 @@ Public Class clDeviceInfo
     ''' Takes 0 and 1 in declaration order. These are the numbers stored in _regimdop and written by
     ''' SaveConfig.
     ''' </summary>
-    Public Enum eRigimDop
+    Public Enum eRegimDop
         Отключен = 0
         Регистратор
     End Enum
@@ -1394,7 +1394,7 @@ Public Class clDeviceInfo
     Private _typedevice As eDevices
     Private _mfunction() As eFunction
     Private _mregims() As eRegimMain
-    Private _dregims() As eRigimDop
+    Private _dregims() As eRegimDop
     Private _id As Long = 0
     Private _adress As Integer = 0
     Private _adressradio As Integer = 0

@@ -569,7 +569,7 @@ Partial Public Class frmMain
 
         TARIROVKA_RB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetMainRegims, eRegimMain.ТАРИРОВКА) > -1, True, False)
         SUMMATOR_RB.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetMainRegims, eRegimMain.СУММАТОР) > -1, True, False)
-        REGISTRATOR_CHK.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRigimDop.Регистратор) > -1, True, False)
+        REGISTRATOR_CHK.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRegimDop.Регистратор) > -1, True, False)
 
         ADRESSRADIO_NUD.Enabled = IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Радиотрансивер) > -1, True, False)
         '__________определяем что можем подключать подтяжку у импульсного________________
@@ -665,7 +665,7 @@ Partial Public Class frmMain
 
         '___________настройка интерфейса дополнительной связи________________
         ' вкладка сумматор 
-        INTERFACE_1WIRE_rb.Enabled = Not IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRigimDop.Регистратор) > -1, True, False)
+        INTERFACE_1WIRE_rb.Enabled = Not IIf(Array.IndexOf(device.DeviceProgram.GetDopRegims, eRegimDop.Регистратор) > -1, True, False)
 
         ' PCB revisions 8 to 11 disable the resistor option even when RS232_2 enabled it above, so
         ' this must stay after that line.

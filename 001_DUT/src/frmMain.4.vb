@@ -135,7 +135,7 @@ Partial Public Class frmMain
         SetPageNotExist(tpSummator)
       End If
 
-      If -1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор) Then
+      If -1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRegimDop.Регистратор) Then
         SetPageExistAndEnable(tpRegistrator)
       Else
         SetPageNotExist(tpRegistrator)
@@ -225,7 +225,7 @@ Partial Public Class frmMain
         End If
 
         ' The recorder checkbox follows the device's extra modes; the "none" mode below turns it off.
-        REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
+        REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(.GetDopRegims, clDeviceInfo.eRegimDop.Регистратор), True, False)
         ' Case Else also covers RegimTarirovka_4_20, which is the mode NONE_RB writes.
         Select Case .REGIMMAIN
           Case clDeviceInfo.eRegimMain.Сумматор
@@ -594,7 +594,7 @@ Partial Public Class frmMain
       PANEL_TARIROVKA.Enabled = True
       ' The recorder checkbox is enabled only when the device lists the recorder extra mode. The
       ' panel follows the checkbox state, not its Enabled state.
-      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
+      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRegimDop.Регистратор), True, False)
       PANEL_REGISTRATOR.Enabled = REGISTRATOR_CHK.Checked
       lblRPInfo.Text = txtSummator
       If PANEL_REGISTRATOR.Enabled = True Then
@@ -615,7 +615,7 @@ Partial Public Class frmMain
       device.DeviceProgram.REGIMMAIN(True) = clDeviceInfo.eRegimMain.Тарировка
       PANEL_TARIROVKA.Enabled = True
       PANEL_SUMMATOR.Enabled = False
-      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRigimDop.Регистратор), True, False)
+      REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRegimDop.Регистратор), True, False)
       PANEL_REGISTRATOR.Enabled = REGISTRATOR_CHK.Checked
       lblRPInfo.Text = txtTaririvka
       If PANEL_REGISTRATOR.Enabled = True Then
@@ -628,10 +628,10 @@ Partial Public Class frmMain
 
   Private Sub REGISTRATOR_CHK_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles REGISTRATOR_CHK.Click
     If REGISTRATOR_CHK.Checked Then
-      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRigimDop.Регистратор
+      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRegimDop.Регистратор
       lblRPInfo.Text = txtRegistrator
     Else
-      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRigimDop.Отключен
+      device.DeviceProgram.REGIMDOP(True) = clDeviceInfo.eRegimDop.Отключен
     End If
     PANEL_REGISTRATOR.Enabled = REGISTRATOR_CHK.Checked
     If PANEL_REGISTRATOR.Enabled = True Then
