@@ -1107,7 +1107,7 @@ Public Class clDeviceInfo
 
     Public Sub SaveConfig(ByVal Path As String)
 
-        Dim bufPort As Text.StringBuilder = Nothing
+        Dim bufConfig As New Text.StringBuilder()
         ' ns fixes the decimal point for the E-formatted coefficient lines below.
         Dim ns As New NumberFormatInfo
         With ns
@@ -1115,65 +1115,64 @@ Public Class clDeviceInfo
             .CurrencyGroupSeparator = "."
         End With
 
-        bufPort = New Text.StringBuilder()
         ' The enum member name is written, e.g. "Вектор_Т", not the display name from sDevices, so
         ' the file holds non-ASCII text.
-        bufPort.Append("DEVICE=" & GetTypeDevice.ToString & vbCrLf)
-        bufPort.Append("ID=" & ID_ZAVOD.ToString & vbCrLf)
+        bufConfig.Append("DEVICE=" & GetTypeDevice.ToString & vbCrLf)
+        bufConfig.Append("ID=" & ID_ZAVOD.ToString & vbCrLf)
         ' _adress is set only by the constructor or the ADRESS setter. Default does not reset it.
-        bufPort.Append("ADRESS=" & CStr(_adress) & vbCrLf)
+        bufConfig.Append("ADRESS=" & CStr(_adress) & vbCrLf)
 
-        bufPort.Append("ADRESSRADIO=" & CStr(Me.ADRESSRADIO) & vbCrLf)
+        bufConfig.Append("ADRESSRADIO=" & CStr(Me.ADRESSRADIO) & vbCrLf)
 
-        bufPort.Append("REGIMMAIN=" & CStr(_regimmain) & vbCrLf)
-        bufPort.Append("REGIMDOP=" & CStr(_regimdop) & vbCrLf)
+        bufConfig.Append("REGIMMAIN=" & CStr(_regimmain) & vbCrLf)
+        bufConfig.Append("REGIMDOP=" & CStr(_regimdop) & vbCrLf)
 
-        bufPort.Append("SENSORCOUNT=" & CStr(_sensorcount) & vbCrLf)
-        bufPort.Append("SENSORLEN=" & CStr(_sensorlen) & vbCrLf)
+        bufConfig.Append("SENSORCOUNT=" & CStr(_sensorcount) & vbCrLf)
+        bufConfig.Append("SENSORLEN=" & CStr(_sensorlen) & vbCrLf)
 
-        bufPort.Append("DELTAT=" & CStr(_deltaT) & vbCrLf)
-        bufPort.Append("TIZM=" & CStr(_tizm) & vbCrLf)
-        bufPort.Append("KOEFTRACK=" & CStr(_koef_track) & vbCrLf)
-        bufPort.Append("1-WIRE=" & CStr(_1wire_rezistor) & vbCrLf)
-        bufPort.Append("OUT INTERFACE=" & CStr(_out_interface) & vbCrLf)
+        bufConfig.Append("DELTAT=" & CStr(_deltaT) & vbCrLf)
+        bufConfig.Append("TIZM=" & CStr(_tizm) & vbCrLf)
+        bufConfig.Append("KOEFTRACK=" & CStr(_koef_track) & vbCrLf)
+        bufConfig.Append("1-WIRE=" & CStr(_1wire_rezistor) & vbCrLf)
+        bufConfig.Append("OUT INTERFACE=" & CStr(_out_interface) & vbCrLf)
 
-        bufPort.Append("DIAPPAZON_OUT_DATA=" & CStr(_diappazon_out_data) & vbCrLf)
-        bufPort.Append("CENTRONIX_MD=" & CStr(_centronix_md) & vbCrLf)
-        bufPort.Append("CENTRONIX_OM=" & CStr(_centronix_om) & vbCrLf)
-        bufPort.Append("CENTRONIX_MD_INTERVAL=" & CStr(_centronix_md_interval) & vbCrLf)
-        bufPort.Append("CENTRONIX_OM_INTERVAL=" & CStr(_centronix_om_interval) & vbCrLf)
+        bufConfig.Append("DIAPPAZON_OUT_DATA=" & CStr(_diappazon_out_data) & vbCrLf)
+        bufConfig.Append("CENTRONIX_MD=" & CStr(_centronix_md) & vbCrLf)
+        bufConfig.Append("CENTRONIX_OM=" & CStr(_centronix_om) & vbCrLf)
+        bufConfig.Append("CENTRONIX_MD_INTERVAL=" & CStr(_centronix_md_interval) & vbCrLf)
+        bufConfig.Append("CENTRONIX_OM_INTERVAL=" & CStr(_centronix_om_interval) & vbCrLf)
 
-        bufPort.Append("TERMOCOUPLE=" & CStr(_termocouple) & vbCrLf)
-        bufPort.Append("ADRESS OUT DEVICE1=" & CStr(ADRESS_OUT_DEVICE(0)) & vbCrLf)
-        bufPort.Append("ADRESS OUT DEVICE2=" & CStr(Me.ADRESS_OUT_DEVICE(1)) & vbCrLf)
-        bufPort.Append("ADRESS OUT DEVICE3=" & CStr(Me.ADRESS_OUT_DEVICE(2)) & vbCrLf)
+        bufConfig.Append("TERMOCOUPLE=" & CStr(_termocouple) & vbCrLf)
+        bufConfig.Append("ADRESS OUT DEVICE1=" & CStr(ADRESS_OUT_DEVICE(0)) & vbCrLf)
+        bufConfig.Append("ADRESS OUT DEVICE2=" & CStr(Me.ADRESS_OUT_DEVICE(1)) & vbCrLf)
+        bufConfig.Append("ADRESS OUT DEVICE3=" & CStr(Me.ADRESS_OUT_DEVICE(2)) & vbCrLf)
 
         ' Only the first six of the twenty coefficients are written. The "E" format with ns gives
         ' six decimals and a point whatever the culture, e.g. 1.5 becomes "1.500000E+000"; the
         ' values are comma-separated on one line.
-        bufPort.Append("KOEF0=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef0(0).ToString("E", ns), _koef0(1).ToString("E", ns), _koef0(2).ToString("E", ns), _koef0(3).ToString("E", ns), _koef0(4).ToString("E", ns), _koef0(5).ToString("E", ns)) & vbCrLf)
-        bufPort.Append("KOEF1=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef1(0).ToString("E", ns), _koef1(1).ToString("E", ns), _koef1(2).ToString("E", ns), _koef1(3).ToString("E", ns), _koef1(4).ToString("E", ns), _koef1(5).ToString("E", ns)) & vbCrLf)
-        bufPort.Append("KOEF2=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef2(0).ToString("E", ns), _koef2(1).ToString("E", ns), _koef2(2).ToString("E", ns), _koef2(3).ToString("E", ns), _koef2(4).ToString("E", ns), _koef2(5).ToString("E", ns)) & vbCrLf)
-        bufPort.Append("KOEF3=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef3(0).ToString("E", ns), _koef3(1).ToString("E", ns), _koef3(2).ToString("E", ns), _koef3(3).ToString("E", ns), _koef3(4).ToString("E", ns), _koef3(5).ToString("E", ns)) & vbCrLf)
-        bufPort.Append("CAPACITY=" & String.Format("{0},{1},{2},{3}", _capacity(0).ToString("E", ns), _capacity(1).ToString("E", ns), _capacity(2).ToString("E", ns), _capacity(3).ToString("E", ns)) & vbCrLf)
+        bufConfig.Append("KOEF0=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef0(0).ToString("E", ns), _koef0(1).ToString("E", ns), _koef0(2).ToString("E", ns), _koef0(3).ToString("E", ns), _koef0(4).ToString("E", ns), _koef0(5).ToString("E", ns)) & vbCrLf)
+        bufConfig.Append("KOEF1=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef1(0).ToString("E", ns), _koef1(1).ToString("E", ns), _koef1(2).ToString("E", ns), _koef1(3).ToString("E", ns), _koef1(4).ToString("E", ns), _koef1(5).ToString("E", ns)) & vbCrLf)
+        bufConfig.Append("KOEF2=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef2(0).ToString("E", ns), _koef2(1).ToString("E", ns), _koef2(2).ToString("E", ns), _koef2(3).ToString("E", ns), _koef2(4).ToString("E", ns), _koef2(5).ToString("E", ns)) & vbCrLf)
+        bufConfig.Append("KOEF3=" & String.Format("{0},{1},{2},{3},{4},{5}", _koef3(0).ToString("E", ns), _koef3(1).ToString("E", ns), _koef3(2).ToString("E", ns), _koef3(3).ToString("E", ns), _koef3(4).ToString("E", ns), _koef3(5).ToString("E", ns)) & vbCrLf)
+        bufConfig.Append("CAPACITY=" & String.Format("{0},{1},{2},{3}", _capacity(0).ToString("E", ns), _capacity(1).ToString("E", ns), _capacity(2).ToString("E", ns), _capacity(3).ToString("E", ns)) & vbCrLf)
         ' These lines and KOEFTRACK go through plain ToString or CStr, so their decimal separator
         ' follows the current culture, unlike the KOEF and CAPACITY lines.
-        bufPort.Append("C_UDEL=" & _c_udel.ToString & vbCrLf)
-        bufPort.Append("K_DIEL=" & _k_diel.ToString & vbCrLf)
-        bufPort.Append("F_OUT_MIN=" & _f_out_min.ToString & vbCrLf)
-        bufPort.Append("F_OUT_MAX=" & _f_out_max.ToString & vbCrLf)
-        bufPort.Append("ANALOG_DIAPAZON=" & _analog_diapazon.ToString & vbCrLf)
-        bufPort.Append("RS232_BAUDRATE=" & _RS232_baudrate.ToString & vbCrLf)
-        bufPort.Append("RS232_PARITY=" & _RS232_parity.ToString & vbCrLf)
+        bufConfig.Append("C_UDEL=" & _c_udel.ToString & vbCrLf)
+        bufConfig.Append("K_DIEL=" & _k_diel.ToString & vbCrLf)
+        bufConfig.Append("F_OUT_MIN=" & _f_out_min.ToString & vbCrLf)
+        bufConfig.Append("F_OUT_MAX=" & _f_out_max.ToString & vbCrLf)
+        bufConfig.Append("ANALOG_DIAPAZON=" & _analog_diapazon.ToString & vbCrLf)
+        bufConfig.Append("RS232_BAUDRATE=" & _RS232_baudrate.ToString & vbCrLf)
+        bufConfig.Append("RS232_PARITY=" & _RS232_parity.ToString & vbCrLf)
 
-        bufPort.Append("R_PULL_UP=" & _r_pull_up.ToString & vbCrLf)
+        bufConfig.Append("R_PULL_UP=" & _r_pull_up.ToString & vbCrLf)
 
         Try
             ' FileMode.Create replaces an existing file. StreamWriter writes UTF-8 without a byte
             ' order mark, and Close flushes the buffer and closes the stream as well.
             Dim f As New IO.FileStream(Path, IO.FileMode.Create)
             Dim sw As New IO.StreamWriter(f)
-            sw.Write(bufPort.ToString)
+            sw.Write(bufConfig.ToString)
             sw.Close()
         Catch ex As Exception
             ' Any IO error only shows a message box; the caller gets no exception and cannot tell
