@@ -52,7 +52,6 @@ Public Class clSQL
             End Try
     End Sub
     Public Function SelectYearFromDB(ByVal id As ULong) As Integer()
-        Dim t As Date = Now
         Dim tag As New ArrayList
         Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
         Dim sqlcmd As SqlCommand = New SqlCommand("SELECT DISTINCT DATEPART(YY,_DATE) FROM [VALUES] WHERE _GOSNUM=@_GOSNUM ORDER BY DATEPART(YY,_DATE) ASC", sqlconn)
@@ -80,7 +79,6 @@ Public Class clSQL
         Return tag.ToArray(GetType(Integer))
     End Function
     Public Function SelectMonthFromDB(ByVal id As ULong, ByVal year As Integer) As Integer()
-        Dim t As Date = Now
         Dim tag As New ArrayList
         Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
 
@@ -114,7 +112,6 @@ Public Class clSQL
         Return tag.ToArray(GetType(Integer))
     End Function
     Public Function SelectDayFromDB(ByVal id As ULong, ByVal year As Integer, ByVal month As Integer) As Integer()
-        Dim t As Date = Now
         Dim tag As New ArrayList
         Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
 
@@ -150,8 +147,6 @@ Public Class clSQL
         Return tag.ToArray(GetType(Integer))
     End Function
     Public Function DelValues(ByVal id As Integer, ByVal begin As Date, ByVal [end] As Date) As Integer
-        Dim t As Date = Now
-        Dim tag As New ArrayList
         Dim sqlconn As SqlConnection = New SqlConnection(String.Format(_connection, _bazapath))
         ' Only rows of this vehicle with begin < _DATE < end are removed. Rows exactly at a bound
         ' stay.
