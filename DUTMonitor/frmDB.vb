@@ -131,10 +131,9 @@ Partial Public Class frmDB
     End Sub
 
     Private Sub btnAddAvto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAddAvto.Click
-        Dim s As New DataSet1.GOSNUMDataTable
         ' frmGosNum edits a copy of sql.GOSNUM; on OK the copy is written to the database and the
         ' list filled again from it, and the copy is disposed after the dialog closes.
-        s = sql.GOSNUM.Copy
+        Dim s As DataSet1.GOSNUMDataTable = sql.GOSNUM.Copy
 
         Dim Fi As New frmGosNum(s)
         If Fi.ShowDialog() = Windows.Forms.DialogResult.OK Then
