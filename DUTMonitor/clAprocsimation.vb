@@ -344,7 +344,7 @@ Public Class clAprocsimation
                 ' Rounding comes before flattening so the equality test below can match readings
                 ' that differ only below digit places. The CSng above limits precision to Single
                 ' first.
-                level = Math.Round(CType(LastValue, Double), digit)
+                level = Math.Round(LastValue, digit)
                 If half Then
                     level = RoundHalf(level, digit)
                 End If
@@ -440,8 +440,6 @@ Public Class clAprocsimation
             ' by 2 and read i + 1, so the list must hold start/end pairs.
             If (Al.Count And 1) = 1 Then
                 Al.Add(value.Rows(i - 1))
-            Else
-
             End If
             ZapravkaRows = CType(Al.ToArray(GetType(DataRow)), DataRow())
             R.AllZapravkiCapasity = 0
@@ -544,8 +542,7 @@ Public Class clAprocsimation
         End If
 
         'дальше строим алгоритм начисления сливов
-        Dim SlivRows() As DataRow = Nothing
-        SlivRows = CType(Al.ToArray(GetType(DataRow)), DataRow())
+        Dim SlivRows() As DataRow = CType(Al.ToArray(GetType(DataRow)), DataRow())
         R.AllSlivCapasity = 0
         Dim sliv As Double = 0
         R.SlivDetails.Clear()
@@ -592,7 +589,7 @@ Public Class DateValueEditor
         End If
         Dim edSvc As System.Windows.Forms.Design.IWindowsFormsEditorService = _
             CType(provider.GetService(GetType(System.Windows.Forms.Design.IWindowsFormsEditorService)), System.Windows.Forms.Design.IWindowsFormsEditorService)
-        If Not (edSvc Is Nothing) Then
+        If edSvc IsNot Nothing Then
             ValueControl = New DateValueControl(CType(value, ArrayList))
             edSvc.DropDownControl(ValueControl)
             ' The setters of the detail properties discard the value, so what the control returns
@@ -603,7 +600,7 @@ Public Class DateValueEditor
     End Function
     Public Overrides Sub PaintValue(ByVal e As System.Drawing.Design.PaintValueEventArgs)
         Using f As New Font("Microsoft Sans Serif", 7.0!, FontStyle.Bold, Drawing.GraphicsUnit.Pixel)
-            e.Graphics.DrawString("Z", f, Brushes.Red, CType(8, Single), CType(4, Single))
+            e.Graphics.DrawString("Z", f, Brushes.Red, 8, 4)
         End Using
     End Sub
 
