@@ -990,8 +990,8 @@ Partial Public Class clDevice
                 ' The direct polling mode is used when the interface matches the device's
                 ' OUTINTERFACE: 1-Wire with 2, or RS-232 with 0. Any other combination uses the
                 ' command 20 stream below.
-                If (OutInterface = clConvertor.clDeviceConvertor.eInterface.Wire1 And DeviceDevice.OUTINTERFACE = 2) Or _
-                    (OutInterface = clConvertor.clDeviceConvertor.eInterface.RS232 And DeviceDevice.OUTINTERFACE = 0) Then
+                If (OutInterface = clConvertor.clDeviceConvertor.eInterface.Wire1 And DeviceDevice.OUTINTERFACE = clDeviceInfo.eOutInterface.OUT_1WIRE) Or _
+                    (OutInterface = clConvertor.clDeviceConvertor.eInterface.RS232 And DeviceDevice.OUTINTERFACE = clDeviceInfo.eOutInterface.RS232) Then
 
                     SubUIMessage("Поток передачи данных включен!", count_all, count_all)
                     _ThreadValuesStatus = True
