@@ -1,6 +1,5 @@
 #Region "Imports"
 
-Imports Tarirovka.ExcelExport
 Imports System.Security.AccessControl
 
 #End Region

@@ -1,11 +1,8 @@
 Imports System.Runtime.CompilerServices
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Xml.Serialization
-Imports DUT.GuardedControls
 Imports System.Drawing.Design
 Imports Device
-Imports i_4_20ma_tarirovka
-Imports i_4_20ma_tarirovka.Tarirovka
 Imports System.Drawing
 
 
