@@ -229,7 +229,7 @@ Partial Public Class frmMain
             End If
 
             ' The stream starts whether or not the data window was opened.
-            dev.RUN(8, Nothing)
+            dev.RUN(Global.Device.clDevice.eCMD.ThreadValuesOnOff, Nothing)
 
             btnStream.Text = "Откл. измерение"
             btnStream2.Text = "Откл. измерение"
@@ -433,7 +433,7 @@ Partial Public Class frmMain
             TARIROVKA3.CalculateTrendAndKoef(1)
             VisblePanel(False)
 
-            dev.RUN(10, Nothing)
+            dev.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, Nothing)
         End If
     End Sub
 
@@ -489,7 +489,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub tbnVerifyAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVerify.Click, tbnVerifyAll.Click
         VisblePanel(False)
-        dev.RUN(3, Nothing)
+        dev.RUN(Global.Device.clDevice.eCMD.VerifyAll, Nothing)
     End Sub
 
 End Class

@@ -254,7 +254,7 @@ Partial Public Class frmMain
 
                 VisblePanel(True)
 
-                If device.DeviceProgram.GetTypeDevice <> 0 Then
+                If device.DeviceProgram.GetTypeDevice <> eDevices.NONE Then
                     Try
                         InitPanel(True)
 
@@ -290,7 +290,7 @@ Partial Public Class frmMain
 
                 FillUI(False)
 
-                If Rezult <> 0 Then btnApply.Enabled = False
+                If Rezult <> DialogResult.None Then btnApply.Enabled = False
 
                 lblDevice.Text = device.DeviceProgram.GetName & " (адрес - " & device.DeviceProgram.ADRESS & ")"
 
@@ -309,7 +309,7 @@ Partial Public Class frmMain
 
                 VisblePanel(True)
 
-                If device.DeviceProgram.GetTypeDevice <> 0 Then InitPanel(True)
+                If device.DeviceProgram.GetTypeDevice <> eDevices.NONE Then InitPanel(True)
 
             Case clDevice.eCMD.Simple '===================================================================================================
 
@@ -332,7 +332,7 @@ Partial Public Class frmMain
                 VisblePanel(True)
 
                 ' InitPanel is skipped when the device type is 0.
-                If device.DeviceProgram.GetTypeDevice <> 0 Then InitPanel(True)
+                If device.DeviceProgram.GetTypeDevice <> eDevices.NONE Then InitPanel(True)
 
             Case clDevice.eCMD.ThreadValuesOnOff '}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}}
                 lblT.Text = "---"
@@ -356,7 +356,7 @@ Partial Public Class frmMain
 
                 ' With type 0 there is no capability data to go by, so the panels and buttons are
                 ' enabled directly.
-                If device.DeviceProgram.GetTypeDevice <> 0 Then
+                If device.DeviceProgram.GetTypeDevice <> eDevices.NONE Then
                     InitPanel(False)
                     FillUI(False)
                 Else

@@ -208,10 +208,10 @@ Partial Public Class frmMain
         ' A value of 1, or any value outside 0..2, selects no radio button, so the previous choice
         ' stays checked.
         Select Case .OUTINTERFACE
-          Case 0
+          Case clDeviceInfo.eOutInterface.RS232
             INTERFACE_RS485_rb.Checked = True
-          Case 1
-          Case 2
+          Case clDeviceInfo.eOutInterface.Radio
+          Case clDeviceInfo.eOutInterface.OUT_1WIRE
             INTERFACE_1WIRE_rb.Checked = True
         End Select
 
@@ -252,9 +252,9 @@ Partial Public Class frmMain
         End Select
 
         Select Case .REGIMDOP
-          Case 1
+          Case clDeviceInfo.eRegimDop.Регистратор
             REGISTRATOR_CHK.Checked = True
-          Case 0
+          Case clDeviceInfo.eRegimDop.Отключен
             REGISTRATOR_CHK.Checked = False
         End Select
 
@@ -406,11 +406,11 @@ Partial Public Class frmMain
 
       ' This reads REGIMMAIN from DeviceDevice, not DeviceProgram. Modes 0 and 1 show level only,
       ' 2 shows volume, and every other value shows total volume.
-      If (device.DeviceDevice.REGIMMAIN() = 1) Or (device.DeviceDevice.REGIMMAIN() = 0) Then
+      If (device.DeviceDevice.REGIMMAIN() = clDeviceInfo.eRegimMain.ДУТ) Or (device.DeviceDevice.REGIMMAIN() = clDeviceInfo.eRegimMain.Отключен) Then
         NameSumCap_ue.Text = "Уровень топлива, у.е."
         NameSymCap_l.Visible = False
         lblSymCap_l.Visible = False
-      ElseIf device.DeviceDevice.REGIMMAIN() = 2 Then
+      ElseIf device.DeviceDevice.REGIMMAIN() = clDeviceInfo.eRegimMain.Тарировка Then
         NameSumCap_ue.Text = "Объем , у.е."
         NameSymCap_l.Text = "Объем , л"
         NameSymCap_l.Visible = True
