@@ -194,7 +194,7 @@ Partial Public Class frmMain
     Private Sub tsDatchks_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsDatchks.SelectedIndexChanged
         ' SelectedIndex is -1 when nothing is selected, and that must not reach CurrentItem.
         If tsDatchks.SelectedIndex > -1 Then
-            TARORVKA_PANELS.CurrentItem = tsDatchks.SelectedIndex
+            TARIROVKA_PANELS.CurrentItem = tsDatchks.SelectedIndex
         End If
 
     End Sub
@@ -431,7 +431,7 @@ Partial Public Class frmMain
             TARIROVKA1.CalculateTrendAndKoef(1)
             TARIROVKA2.CalculateTrendAndKoef(1)
             TARIROVKA3.CalculateTrendAndKoef(1)
-            VisblePanel(False)
+            VisiblePanel(False)
 
             dev.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, Nothing)
         End If
@@ -488,7 +488,7 @@ Partial Public Class frmMain
         Next
     End Sub
     Private Sub tbnVerifyAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnVerify.Click, tbnVerifyAll.Click
-        VisblePanel(False)
+        VisiblePanel(False)
         dev.RUN(Global.Device.clDevice.eCMD.VerifyAll, Nothing)
     End Sub
 

@@ -277,7 +277,7 @@ Partial Public Class frmMain
             ' byte.
             device.DeviceProgram.ADRESS(False) = Convert.ToByte(F.ADRESS.Value)
             ADRESS_NUD.Value = device.DeviceProgram.ADRESS(True)
-            VisblePanel(False)
+            VisiblePanel(False)
             device.RUN(Global.Device.clDevice.eCMD.SetNewAdress, Nothing)
         End If
         F.Dispose()
@@ -371,7 +371,7 @@ Partial Public Class frmMain
         End If
         If MessageBox.Show("Вы уверены что хотите записать коэффициенты для текущего датчика ?", "ДУТ Конфигуратор", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             TARIROVKA0.CalculateTrendAndKoef(1)
-            VisblePanel(False)
+            VisiblePanel(False)
             ' The argument is the sensor index and must match the TARIROVKA control, 0 to 3.
             device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 0)
         Else
@@ -387,7 +387,7 @@ Partial Public Class frmMain
 
         If MessageBox.Show("Вы уверены что хотите записать коэффициенты для текущего датчика ?", "ДУТ Конфигуратор", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             TARIROVKA1.CalculateTrendAndKoef(1)
-            VisblePanel(False)
+            VisiblePanel(False)
             device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 1)
         Else
             Return
@@ -401,7 +401,7 @@ Partial Public Class frmMain
         End If
         If MessageBox.Show("Вы уверены что хотите записать коэффициенты для текущего датчика ?", "ДУТ Конфигуратор", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             TARIROVKA2.CalculateTrendAndKoef(1)
-            VisblePanel(False)
+            VisiblePanel(False)
             device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 2)
         Else
             Return
@@ -415,7 +415,7 @@ Partial Public Class frmMain
         End If
         If MessageBox.Show("Вы уверены что хотите записать коэффициенты для текущего датчика ?", "ДУТ Конфигуратор", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             TARIROVKA3.CalculateTrendAndKoef(1)
-            VisblePanel(False)
+            VisiblePanel(False)
             device.RUN(Global.Device.clDevice.eCMD.WriteKoefOnly, 3)
         Else
             Return
@@ -423,7 +423,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub FirstCalibrovka_btn_click() Handles FirstCalibrovka.btn_click
-        VisblePanel(False)
+        VisiblePanel(False)
     End Sub
 #End Region
 
@@ -467,10 +467,10 @@ Partial Public Class frmMain
     ''' Both Click and CheckedChanged are handled, so one change can write the same value twice. The
     ''' write is idempotent.
     ''' </summary>
-    Private Sub ANALOG_DAIPAZON1_RB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ANALOG_DAIPAZON1_RB.CheckedChanged, ANALOG_DAIPAZON1_RB.Click, ANALOG_DAIPAZON2_RB.CheckedChanged, ANALOG_DAIPAZON2_RB.Click
+    Private Sub ANALOG_DIAPAZON1_RB_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ANALOG_DIAPAZON1_RB.CheckedChanged, ANALOG_DIAPAZON1_RB.Click, ANALOG_DIAPAZON2_RB.CheckedChanged, ANALOG_DIAPAZON2_RB.Click
         If device IsNot Nothing Then
-            If ANALOG_DAIPAZON1_RB.Checked Then device.DeviceProgram.ANALOG_DIAPAZON(True) = 0
-            If ANALOG_DAIPAZON2_RB.Checked Then device.DeviceProgram.ANALOG_DIAPAZON(True) = 1
+            If ANALOG_DIAPAZON1_RB.Checked Then device.DeviceProgram.ANALOG_DIAPAZON(True) = 0
+            If ANALOG_DIAPAZON2_RB.Checked Then device.DeviceProgram.ANALOG_DIAPAZON(True) = 1
         End If
     End Sub
 
@@ -482,7 +482,7 @@ Partial Public Class frmMain
             If device.DeviceDevice.RS232_BAUDRATE(True) <> F.BaudRate.SelectedIndex Or device.DeviceDevice.RS232_PARITY(True) <> F.Parity.SelectedIndex Then
                 device.DeviceProgram.RS232_BAUDRATE(False) = F.BaudRate.SelectedIndex
                 device.DeviceProgram.RS232_PARITY(False) = F.Parity.SelectedIndex
-                VisblePanel(False)
+                VisiblePanel(False)
                 device.RUN(Global.Device.clDevice.eCMD.SetRS232Options, Nothing)
             End If
         End If
@@ -534,7 +534,7 @@ Partial Public Class frmMain
             ' The UI shows the defaults even if the user declines to write them to the device.
             FillUI(False)
             If MessageBox.Show("Записать заводские настройки в устройство?" & vbNewLine & "ВНИМАНИЕ!!!" & vbNewLine & "При записи параметров заводских настроек все текушие параметры устройства будут перезаписаны и обнулены коэффициенты тарирования!", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                VisblePanel(False)
+                VisiblePanel(False)
                 device.RUN(Global.Device.clDevice.eCMD.WriteDefault, True)
             End If
         End If

@@ -104,8 +104,8 @@ Partial Class frmMain
         Me.RS232_Param_lbl = New System.Windows.Forms.Label()
         Me.btnSetParamRS232 = New System.Windows.Forms.Button()
         Me.ANALOG_GRB = New System.Windows.Forms.GroupBox()
-        Me.ANALOG_DAIPAZON2_RB = New System.Windows.Forms.RadioButton()
-        Me.ANALOG_DAIPAZON1_RB = New System.Windows.Forms.RadioButton()
+        Me.ANALOG_DIAPAZON2_RB = New System.Windows.Forms.RadioButton()
+        Me.ANALOG_DIAPAZON1_RB = New System.Windows.Forms.RadioButton()
         Me.F_GRB = New System.Windows.Forms.GroupBox()
         Me.R_PULL_UP_CH = New System.Windows.Forms.CheckBox()
         Me.F_HIGH_NUD = New System.Windows.Forms.NumericUpDown()
@@ -150,7 +150,7 @@ Partial Class frmMain
         Me.Label8 = New System.Windows.Forms.Label()
         Me.tpTarirovka = New DUT.clTabPage()
         Me.PANEL_TARIROVKA = New System.Windows.Forms.GroupBox()
-        Me.TARORVKA_PANELS = New WindowsControlLibrary1.UserControl1()
+        Me.TARIROVKA_PANELS = New WindowsControlLibrary1.UserControl1()
         Me.Panel5 = New System.Windows.Forms.Panel()
         Me.TARIROVKA0 = New Tarirovka.UserControl1()
         Me.Panel6 = New System.Windows.Forms.Panel()
@@ -230,7 +230,7 @@ Partial Class frmMain
         CType(Me.nud1, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.tpTarirovka.SuspendLayout()
         Me.PANEL_TARIROVKA.SuspendLayout()
-        Me.TARORVKA_PANELS.SuspendLayout()
+        Me.TARIROVKA_PANELS.SuspendLayout()
         Me.Panel5.SuspendLayout()
         Me.Panel6.SuspendLayout()
         Me.Panel7.SuspendLayout()
@@ -1236,8 +1236,8 @@ Partial Class frmMain
         '
         'ANALOG_GRB
         '
-        Me.ANALOG_GRB.Controls.Add(Me.ANALOG_DAIPAZON2_RB)
-        Me.ANALOG_GRB.Controls.Add(Me.ANALOG_DAIPAZON1_RB)
+        Me.ANALOG_GRB.Controls.Add(Me.ANALOG_DIAPAZON2_RB)
+        Me.ANALOG_GRB.Controls.Add(Me.ANALOG_DIAPAZON1_RB)
         Me.ANALOG_GRB.Location = New System.Drawing.Point(306, 324)
         Me.ANALOG_GRB.Name = "ANALOG_GRB"
         Me.ANALOG_GRB.Size = New System.Drawing.Size(299, 48)
@@ -1245,27 +1245,27 @@ Partial Class frmMain
         Me.ANALOG_GRB.TabStop = False
         Me.ANALOG_GRB.Text = "Диапазон напряжений на аналоговом выходе"
         '
-        'ANALOG_DAIPAZON2_RB
+        'ANALOG_DIAPAZON2_RB
         '
-        Me.ANALOG_DAIPAZON2_RB.AutoSize = True
-        Me.ANALOG_DAIPAZON2_RB.Location = New System.Drawing.Point(171, 21)
-        Me.ANALOG_DAIPAZON2_RB.Name = "ANALOG_DAIPAZON2_RB"
-        Me.ANALOG_DAIPAZON2_RB.Size = New System.Drawing.Size(100, 17)
-        Me.ANALOG_DAIPAZON2_RB.TabIndex = 0
-        Me.ANALOG_DAIPAZON2_RB.TabStop = True
-        Me.ANALOG_DAIPAZON2_RB.Text = "от 2,5 до 10 (В)"
-        Me.ANALOG_DAIPAZON2_RB.UseVisualStyleBackColor = True
+        Me.ANALOG_DIAPAZON2_RB.AutoSize = True
+        Me.ANALOG_DIAPAZON2_RB.Location = New System.Drawing.Point(171, 21)
+        Me.ANALOG_DIAPAZON2_RB.Name = "ANALOG_DIAPAZON2_RB"
+        Me.ANALOG_DIAPAZON2_RB.Size = New System.Drawing.Size(100, 17)
+        Me.ANALOG_DIAPAZON2_RB.TabIndex = 0
+        Me.ANALOG_DIAPAZON2_RB.TabStop = True
+        Me.ANALOG_DIAPAZON2_RB.Text = "от 2,5 до 10 (В)"
+        Me.ANALOG_DIAPAZON2_RB.UseVisualStyleBackColor = True
         '
-        'ANALOG_DAIPAZON1_RB
+        'ANALOG_DIAPAZON1_RB
         '
-        Me.ANALOG_DAIPAZON1_RB.AutoSize = True
-        Me.ANALOG_DAIPAZON1_RB.Location = New System.Drawing.Point(39, 21)
-        Me.ANALOG_DAIPAZON1_RB.Name = "ANALOG_DAIPAZON1_RB"
-        Me.ANALOG_DAIPAZON1_RB.Size = New System.Drawing.Size(103, 17)
-        Me.ANALOG_DAIPAZON1_RB.TabIndex = 0
-        Me.ANALOG_DAIPAZON1_RB.TabStop = True
-        Me.ANALOG_DAIPAZON1_RB.Text = "от 0,5 до 4,5 (В)"
-        Me.ANALOG_DAIPAZON1_RB.UseVisualStyleBackColor = True
+        Me.ANALOG_DIAPAZON1_RB.AutoSize = True
+        Me.ANALOG_DIAPAZON1_RB.Location = New System.Drawing.Point(39, 21)
+        Me.ANALOG_DIAPAZON1_RB.Name = "ANALOG_DIAPAZON1_RB"
+        Me.ANALOG_DIAPAZON1_RB.Size = New System.Drawing.Size(103, 17)
+        Me.ANALOG_DIAPAZON1_RB.TabIndex = 0
+        Me.ANALOG_DIAPAZON1_RB.TabStop = True
+        Me.ANALOG_DIAPAZON1_RB.Text = "от 0,5 до 4,5 (В)"
+        Me.ANALOG_DIAPAZON1_RB.UseVisualStyleBackColor = True
         '
         'F_GRB
         '
@@ -1732,7 +1732,7 @@ Partial Class frmMain
         '
         'PANEL_TARIROVKA
         '
-        Me.PANEL_TARIROVKA.Controls.Add(Me.TARORVKA_PANELS)
+        Me.PANEL_TARIROVKA.Controls.Add(Me.TARIROVKA_PANELS)
         Me.PANEL_TARIROVKA.Controls.Add(Me.ToolStrip2)
         Me.PANEL_TARIROVKA.Dock = System.Windows.Forms.DockStyle.Fill
         Me.PANEL_TARIROVKA.Location = New System.Drawing.Point(3, 23)
@@ -1741,19 +1741,19 @@ Partial Class frmMain
         Me.PANEL_TARIROVKA.TabIndex = 1
         Me.PANEL_TARIROVKA.TabStop = False
         '
-        'TARORVKA_PANELS
+        'TARIROVKA_PANELS
         '
-        Me.TARORVKA_PANELS.Controls.Add(Me.Panel5)
-        Me.TARORVKA_PANELS.Controls.Add(Me.Panel6)
-        Me.TARORVKA_PANELS.Controls.Add(Me.Panel7)
-        Me.TARORVKA_PANELS.Controls.Add(Me.Panel8)
-        Me.TARORVKA_PANELS.CurrentItem = 0
-        Me.TARORVKA_PANELS.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.TARORVKA_PANELS.Items = New System.Windows.Forms.Panel() {Me.Panel5, Me.Panel6, Me.Panel7, Me.Panel8}
-        Me.TARORVKA_PANELS.Location = New System.Drawing.Point(3, 16)
-        Me.TARORVKA_PANELS.Name = "TARORVKA_PANELS"
-        Me.TARORVKA_PANELS.Size = New System.Drawing.Size(614, 447)
-        Me.TARORVKA_PANELS.TabIndex = 3
+        Me.TARIROVKA_PANELS.Controls.Add(Me.Panel5)
+        Me.TARIROVKA_PANELS.Controls.Add(Me.Panel6)
+        Me.TARIROVKA_PANELS.Controls.Add(Me.Panel7)
+        Me.TARIROVKA_PANELS.Controls.Add(Me.Panel8)
+        Me.TARIROVKA_PANELS.CurrentItem = 0
+        Me.TARIROVKA_PANELS.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TARIROVKA_PANELS.Items = New System.Windows.Forms.Panel() {Me.Panel5, Me.Panel6, Me.Panel7, Me.Panel8}
+        Me.TARIROVKA_PANELS.Location = New System.Drawing.Point(3, 16)
+        Me.TARIROVKA_PANELS.Name = "TARIROVKA_PANELS"
+        Me.TARIROVKA_PANELS.Size = New System.Drawing.Size(614, 447)
+        Me.TARIROVKA_PANELS.TabIndex = 3
         '
         'Panel5
         '
@@ -2247,7 +2247,7 @@ Partial Class frmMain
         Me.tpTarirovka.ResumeLayout(False)
         Me.PANEL_TARIROVKA.ResumeLayout(False)
         Me.PANEL_TARIROVKA.PerformLayout()
-        Me.TARORVKA_PANELS.ResumeLayout(False)
+        Me.TARIROVKA_PANELS.ResumeLayout(False)
         Me.Panel5.ResumeLayout(False)
         Me.Panel6.ResumeLayout(False)
         Me.Panel7.ResumeLayout(False)
@@ -2350,7 +2350,7 @@ Partial Class frmMain
     Friend WithEvents ToolStripSeparator8 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents tsDatchks As System.Windows.Forms.ToolStripComboBox
-    Friend WithEvents TARORVKA_PANELS As WindowsControlLibrary1.UserControl1
+    Friend WithEvents TARIROVKA_PANELS As WindowsControlLibrary1.UserControl1
     Friend WithEvents Panel5 As System.Windows.Forms.Panel
     Friend WithEvents Panel6 As System.Windows.Forms.Panel
     Friend WithEvents Panel7 As System.Windows.Forms.Panel
@@ -2423,8 +2423,8 @@ Partial Class frmMain
     Friend WithEvents Label27 As System.Windows.Forms.Label
     Friend WithEvents F_LOW_NUD As System.Windows.Forms.NumericUpDown
     Friend WithEvents Label25 As System.Windows.Forms.Label
-    Friend WithEvents ANALOG_DAIPAZON1_RB As System.Windows.Forms.RadioButton
-    Friend WithEvents ANALOG_DAIPAZON2_RB As System.Windows.Forms.RadioButton
+    Friend WithEvents ANALOG_DIAPAZON1_RB As System.Windows.Forms.RadioButton
+    Friend WithEvents ANALOG_DIAPAZON2_RB As System.Windows.Forms.RadioButton
     Friend WithEvents RS232_PARAM_GB As System.Windows.Forms.GroupBox
     Friend WithEvents RS232_Param_lbl As System.Windows.Forms.Label
     Friend WithEvents btnSetParamRS232 As System.Windows.Forms.Button

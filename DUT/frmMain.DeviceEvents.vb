@@ -109,7 +109,7 @@ Partial Public Class frmMain
         device.SetFindFF = Not chkFindFF.Checked
 
         ' The panels stay disabled until the search finishes; device_Finish enables them again.
-        VisblePanel(False)
+        VisiblePanel(False)
 
 
         FillUI()
@@ -138,25 +138,25 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnOptions_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOptions.Click
-        Dim composition As New frmOptions1(rw)
-        If composition.ShowDialog() = DialogResult.OK Then
+        Dim options As New frmOptions1(rw)
+        If options.ShowDialog() = DialogResult.OK Then
 
-            rw.PORT = composition.Port.Text
-            rw.PARITY = composition.Parity.Text
-            rw.HANDSHAKE = composition.DriveThread.Text
-            rw.STOPBITS = composition.StopBits.Text
-            rw.BAUDRATE = composition.BaudRate.Text
-            rw.DATABITS = composition.DataBits.Value.ToString
-            rw.AUTO_USB = composition.CheckBox1.Checked.ToString
+            rw.PORT = options.Port.Text
+            rw.PARITY = options.Parity.Text
+            rw.HANDSHAKE = options.Handshake.Text
+            rw.STOPBITS = options.StopBits.Text
+            rw.BAUDRATE = options.BaudRate.Text
+            rw.DATABITS = options.DataBits.Value.ToString
+            rw.AUTO_USB = options.CheckBox1.Checked.ToString
 
-            rw.BAZA_PATH = composition.OpenFileDialog1.FileName
-            rw.LIM_VALUES = composition.chkMinMaxBak.Checked.ToString
-            rw.CONNECT_TO_START = composition.chkStartDevice.Checked.ToString
-            rw.WRITE_LOG = composition.chLog.Checked.ToString
-            rw.AUTOIZMER = composition.chIzm.Checked
+            rw.BAZA_PATH = options.OpenFileDialog1.FileName
+            rw.LIM_VALUES = options.chkMinMaxBak.Checked.ToString
+            rw.CONNECT_TO_START = options.chkStartDevice.Checked.ToString
+            rw.WRITE_LOG = options.chLog.Checked.ToString
+            rw.AUTOIZMER = options.chIzm.Checked
 
             ' This applies the log setting at once instead of only at the next start.
-            device.comport.log.WRITE_LOG = composition.chLog.Checked
+            device.comport.log.WRITE_LOG = options.chLog.Checked
 
 
         End If
@@ -175,7 +175,7 @@ Partial Public Class frmMain
         End If
 
 
-        composition = Nothing
+        options = Nothing
 
     End Sub
 
@@ -187,7 +187,7 @@ Partial Public Class frmMain
     ''' <summary>
     ''' This toggles the toolbar, tabs and Panel9 together while a device operation runs.
     ''' </summary>
-    Private Sub VisblePanel(ByVal value As Boolean)
+    Private Sub VisiblePanel(ByVal value As Boolean)
         ToolStrip1.Enabled = value
         ClTab1.Enabled = value
         Panel9.Enabled = value
@@ -217,7 +217,7 @@ Partial Public Class frmMain
                     ADRESSRADIO_NUD.Enabled = False
 
 
-                    VisblePanel(False)
+                    VisiblePanel(False)
                     device.RUN(clDevice.eCMD.ReadAll, Nothing)
 
                     lblT.Text = "---"
@@ -226,7 +226,7 @@ Partial Public Class frmMain
 
                 Else
                     lblDevice.Text = "Устройство не подключено"
-                    VisblePanel(True)
+                    VisiblePanel(True)
 
                 End If
 
@@ -252,7 +252,7 @@ Partial Public Class frmMain
 
                 device.FillDeviceInfo(device.DeviceDevice, device.DeviceProgram)
 
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 If device.DeviceProgram.GetTypeDevice <> eDevices.NONE Then
                     Try
@@ -276,7 +276,7 @@ Partial Public Class frmMain
 
             Case clDevice.eCMD.VerifyAll '===================================================================================================
 
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 Dim verifyForm As New frmVerify(device.DeviceProgram, device.DeviceDevice)
                 verifyForm.ShowDialog()
@@ -286,7 +286,7 @@ Partial Public Class frmMain
 
             Case clDevice.eCMD.WriteAll, _
                  clDevice.eCMD.WriteDefault '===================================================================================================
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 FillUI(False)
 
@@ -297,23 +297,23 @@ Partial Public Class frmMain
 
             Case clDevice.eCMD.WriteDateTime '===================================================================================================
 
-                VisblePanel(True)
+                VisiblePanel(True)
 
 
             Case clDevice.eCMD.ClearEE '===================================================================================================
 
-                VisblePanel(True)
+                VisiblePanel(True)
 
 
             Case clDevice.eCMD.TrackKoef '===================================================================================================
 
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 If device.DeviceProgram.GetTypeDevice <> eDevices.NONE Then InitPanel(True)
 
             Case clDevice.eCMD.Simple '===================================================================================================
 
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 FillUI(False)
 
@@ -329,7 +329,7 @@ Partial Public Class frmMain
                 End If
 
             Case clDevice.eCMD.WriteKoefOnly '==========================================================================================================
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 ' InitPanel is skipped when the device type is 0.
                 If device.DeviceProgram.GetTypeDevice <> eDevices.NONE Then InitPanel(True)
@@ -352,7 +352,7 @@ Partial Public Class frmMain
                         End If
                     End If
                 End If
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 ' With type 0 there is no capability data to go by, so the panels and buttons are
                 ' enabled directly.
@@ -386,11 +386,11 @@ Partial Public Class frmMain
                 btnConnectUSB.Enabled = True
 
             Case clDevice.eCMD.ReadEEtoFile
-                VisblePanel(True)
+                VisiblePanel(True)
 
             Case clDevice.eCMD.SetNewAdress
 
-                VisblePanel(True)
+                VisiblePanel(True)
 
                 lblDevice.Text = device.DeviceProgram.GetName & " (адрес - " & device.DeviceProgram.ADRESS & ")"
 
@@ -402,7 +402,7 @@ Partial Public Class frmMain
                 RS232_Param_lbl.Text = String.Format("{0},{1},8,1", abaudrates(device.DeviceDevice.RS232_BAUDRATE), aparity(device.DeviceDevice.RS232_PARITY))
 
 
-                VisblePanel(True)
+                VisiblePanel(True)
         End Select
 
         ' This runs after every command, so it has the last word on the Apply button.
@@ -441,7 +441,7 @@ Partial Public Class frmMain
 
         lblDevice.Text = "Поиск...."
 
-        VisblePanel(False)
+        VisiblePanel(False)
 
         device.RUN(clDevice.eCMD.DetectDevice, Nothing)
 
@@ -614,13 +614,13 @@ Partial Public Class frmMain
             '___________настройка ДАЙАПОЗНОВ показания аналоговых выходов________________
             If IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Аналоговый_Выход_Управляемый) > -1, True, False) Then
                 ANALOG_GRB.Enabled = True
-                ANALOG_DAIPAZON1_RB.Enabled = True
-                ANALOG_DAIPAZON2_RB.Enabled = True
+                ANALOG_DIAPAZON1_RB.Enabled = True
+                ANALOG_DIAPAZON2_RB.Enabled = True
 
             ElseIf IIf(Array.IndexOf(device.DeviceProgram.GetFunction, eFunction.Аналоговый_Выход_Не_Управляемый) > -1, True, False) Then
                 ANALOG_GRB.Enabled = True
-                ANALOG_DAIPAZON1_RB.Enabled = True
-                ANALOG_DAIPAZON2_RB.Enabled = False
+                ANALOG_DIAPAZON1_RB.Enabled = True
+                ANALOG_DIAPAZON2_RB.Enabled = False
 
 
             Else

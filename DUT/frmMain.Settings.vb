@@ -232,7 +232,7 @@ Partial Public Class frmMain
             SetFonStyleEnable(tpSummator)
           Case clDeviceInfo.eRegimMain.Тарировка
             TARIROVKA_RB.Checked = True
-            lblRPInfo.Text = txtTaririvka
+            lblRPInfo.Text = txtTarirovka
             SetFonStyleEnable(tpTarirovka)
             SetFonStyleDisable(tpSummator)
           Case Else
@@ -346,11 +346,11 @@ Partial Public Class frmMain
       F_HIGH_NUD.Value = device.DeviceDevice.F_OUT_MAX()
 
       If 0 = device.DeviceDevice.ANALOG_DIAPAZON Then
-        ANALOG_DAIPAZON1_RB.Checked = True
+        ANALOG_DIAPAZON1_RB.Checked = True
       End If
 
       If 1 = device.DeviceDevice.ANALOG_DIAPAZON Then
-        ANALOG_DAIPAZON2_RB.Checked = True
+        ANALOG_DIAPAZON2_RB.Checked = True
       End If
 
       'Версия >= 3
@@ -434,7 +434,7 @@ Partial Public Class frmMain
 
   Private Sub btnClearEE_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnClearEE.Click
     ' Every device command hides the panel first, while the command runs.
-    VisblePanel(False)
+    VisiblePanel(False)
     device.RUN(clDevice.eCMD.ClearEE, Nothing)
   End Sub
 
@@ -447,7 +447,7 @@ Partial Public Class frmMain
   Private Sub device_EventRequestToConnect() Handles device.EventRequestToConnect
     lblPort.Text = ""
     lblDevice.Text = "Поиск...."
-    VisblePanel(False)
+    VisiblePanel(False)
   End Sub
 
   ''' <summary>
@@ -487,17 +487,17 @@ Partial Public Class frmMain
 #Region "Click"
 
   Private Sub btnApply_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnApply.Click
-    VisblePanel(False)
+    VisiblePanel(False)
     device.RUN(clDevice.eCMD.WriteAll, Nothing)
   End Sub
 
   Private Sub btnSetTime_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetTime.Click
-    VisblePanel(False)
+    VisiblePanel(False)
     device.RUN(clDevice.eCMD.WriteDateTime, Nothing)
   End Sub
 
   Private Sub btnTrackKalibrovka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTrackKalibrovka.Click
-    VisblePanel(False)
+    VisiblePanel(False)
     device.RUN(clDevice.eCMD.TrackKoef, Nothing)
 
   End Sub
@@ -508,7 +508,7 @@ Partial Public Class frmMain
 
 
   Private Sub btnReadData_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadData.Click
-    VisblePanel(False)
+    VisiblePanel(False)
     ' -1 as the argument reads data without choosing a vehicle.
     device.RUN(clDevice.eCMD.ReadEEtoFile, CLng(-1))
   End Sub
@@ -516,7 +516,7 @@ Partial Public Class frmMain
   Private Sub btnReadDataToBaza_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReadDataToBaza.Click
     Dim fOptSave As New frmOptionSave(rw)
     If fOptSave.ShowDialog() = Windows.Forms.DialogResult.OK Then
-      VisblePanel(False)
+      VisiblePanel(False)
       ' The vehicle key comes from the combo Tag. CLng of an empty Tag gives 0, not -1.
       device.RUN(clDevice.eCMD.ReadEEtoFile, CLng(fOptSave.cmbGosNum.Tag))
     End If
@@ -614,7 +614,7 @@ Partial Public Class frmMain
       PANEL_SUMMATOR.Enabled = False
       REGISTRATOR_CHK.Enabled = IIf(-1 < Array.IndexOf(device.DeviceProgram.GetDopRegims, clDeviceInfo.eRegimDop.Регистратор), True, False)
       PANEL_REGISTRATOR.Enabled = REGISTRATOR_CHK.Checked
-      lblRPInfo.Text = txtTaririvka
+      lblRPInfo.Text = txtTarirovka
       If PANEL_REGISTRATOR.Enabled = True Then
         SetFonStyleEnable(tpRegistrator)
       Else
@@ -827,7 +827,7 @@ Partial Public Class frmMain
     cmd = eCmd_kalibrovka.none
     ' The command must be set before RUN(SendCommand), which sends whatever was last set.
     device.SetCommand(cmdCode, data)
-    VisblePanel(False)
+    VisiblePanel(False)
     device.RUN(clDevice.eCMD.Simple, Nothing)
     Return result
   End Function

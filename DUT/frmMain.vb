@@ -45,7 +45,7 @@ Partial Public Class frmMain
     ''' After calibration and table setup the output follows, or equals, the tank volume. No extra
     ''' sensors can be attached.
     ''' </summary>
-    Const txtTaririvka As String = "      После проведения процедуры калибровки и тарирования (см. закладку ""Тарирование""), выходные данные будут прямо пропорциональны или соответствовать объему топлива в топливном баке." & vbCrLf & _
+    Const txtTarirovka As String = "      После проведения процедуры калибровки и тарирования (см. закладку ""Тарирование""), выходные данные будут прямо пропорциональны или соответствовать объему топлива в топливном баке." & vbCrLf & _
         "      Подключение дополнительных датчиков невозможно."
     ''' <summary>
     ''' This device becomes the master that extra sensors attach to. Once it and every extra sensor

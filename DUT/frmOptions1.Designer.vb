@@ -22,7 +22,7 @@ Partial Class frmOptions1
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmOptions1))
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.DataBits = New System.Windows.Forms.NumericUpDown
-        Me.DriveThread = New System.Windows.Forms.ComboBox
+        Me.Handshake = New System.Windows.Forms.ComboBox
         Me.StopBits = New System.Windows.Forms.ComboBox
         Me.Parity = New System.Windows.Forms.ComboBox
         Me.BaudRate = New System.Windows.Forms.ComboBox
@@ -42,7 +42,7 @@ Partial Class frmOptions1
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.chkMinMaxBak = New System.Windows.Forms.CheckBox
         Me.chkStartDevice = New System.Windows.Forms.CheckBox
-        Me.btbBaze = New System.Windows.Forms.Button
+        Me.btnBaze = New System.Windows.Forms.Button
         Me.chLog = New System.Windows.Forms.CheckBox
         Me.chIzm = New System.Windows.Forms.CheckBox
         Me.GroupBox1.SuspendLayout()
@@ -52,7 +52,7 @@ Partial Class frmOptions1
         'GroupBox1
         '
         Me.GroupBox1.Controls.Add(Me.DataBits)
-        Me.GroupBox1.Controls.Add(Me.DriveThread)
+        Me.GroupBox1.Controls.Add(Me.Handshake)
         Me.GroupBox1.Controls.Add(Me.StopBits)
         Me.GroupBox1.Controls.Add(Me.Parity)
         Me.GroupBox1.Controls.Add(Me.BaudRate)
@@ -80,14 +80,14 @@ Partial Class frmOptions1
         Me.DataBits.TabIndex = 2
         Me.DataBits.Value = New Decimal(New Integer() {8, 0, 0, 0})
         '
-        'DriveThread
+        'Handshake
         '
-        Me.DriveThread.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.DriveThread.FormattingEnabled = True
-        Me.DriveThread.Location = New System.Drawing.Point(134, 126)
-        Me.DriveThread.Name = "DriveThread"
-        Me.DriveThread.Size = New System.Drawing.Size(139, 21)
-        Me.DriveThread.TabIndex = 5
+        Me.Handshake.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Handshake.FormattingEnabled = True
+        Me.Handshake.Location = New System.Drawing.Point(134, 126)
+        Me.Handshake.Name = "Handshake"
+        Me.Handshake.Size = New System.Drawing.Size(139, 21)
+        Me.Handshake.TabIndex = 5
         '
         'StopBits
         '
@@ -271,16 +271,16 @@ Partial Class frmOptions1
         Me.chkStartDevice.Text = "Подключать устройство при запуске программы"
         Me.chkStartDevice.UseVisualStyleBackColor = True
         '
-        'btbBaze
+        'btnBaze
         '
-        Me.btbBaze.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
-        Me.btbBaze.Image = CType(resources.GetObject("btbBaze.Image"), System.Drawing.Image)
-        Me.btbBaze.Location = New System.Drawing.Point(144, 255)
-        Me.btbBaze.Name = "btbBaze"
-        Me.btbBaze.Size = New System.Drawing.Size(26, 23)
-        Me.btbBaze.TabIndex = 10
-        Me.btbBaze.Text = "..."
-        Me.btbBaze.UseVisualStyleBackColor = True
+        Me.btnBaze.Font = New System.Drawing.Font("Microsoft Sans Serif", 15.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(204, Byte))
+        Me.btnBaze.Image = CType(resources.GetObject("btnBaze.Image"), System.Drawing.Image)
+        Me.btnBaze.Location = New System.Drawing.Point(144, 255)
+        Me.btnBaze.Name = "btnBaze"
+        Me.btnBaze.Size = New System.Drawing.Size(26, 23)
+        Me.btnBaze.TabIndex = 10
+        Me.btnBaze.Text = "..."
+        Me.btnBaze.UseVisualStyleBackColor = True
         '
         'chLog
         '
@@ -314,7 +314,7 @@ Partial Class frmOptions1
         Me.Controls.Add(Me.chkStartDevice)
         Me.Controls.Add(Me.chkMinMaxBak)
         Me.Controls.Add(Me.Label7)
-        Me.Controls.Add(Me.btbBaze)
+        Me.Controls.Add(Me.btnBaze)
         Me.Controls.Add(Me.RadioButton2)
         Me.Controls.Add(Me.RadioButton1)
         Me.Controls.Add(Me.CheckBox1)
@@ -344,7 +344,7 @@ Partial Class frmOptions1
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents DriveThread As System.Windows.Forms.ComboBox
+    Friend WithEvents Handshake As System.Windows.Forms.ComboBox
     Friend WithEvents StopBits As System.Windows.Forms.ComboBox
     Friend WithEvents Parity As System.Windows.Forms.ComboBox
     Friend WithEvents BaudRate As System.Windows.Forms.ComboBox
@@ -355,7 +355,7 @@ Partial Class frmOptions1
     Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
     Friend WithEvents RadioButton1 As System.Windows.Forms.RadioButton
     Friend WithEvents RadioButton2 As System.Windows.Forms.RadioButton
-    Friend WithEvents btbBaze As System.Windows.Forms.Button
+    Friend WithEvents btnBaze As System.Windows.Forms.Button
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents chkMinMaxBak As System.Windows.Forms.CheckBox

@@ -14,11 +14,11 @@ Public Class frmOptions1
         Port.Items.AddRange(SerialPort.GetPortNames())
         Parity.Items.AddRange([Enum].GetNames(GetType(System.IO.Ports.Parity)))
         StopBits.Items.AddRange([Enum].GetNames(GetType(System.IO.Ports.StopBits)))
-        DriveThread.Items.AddRange([Enum].GetNames(GetType(Handshake)))
+        Handshake.Items.AddRange([Enum].GetNames(GetType(System.IO.Ports.Handshake)))
         Port.Text = rw.PORT
         Parity.Text = rw.PARITY
         StopBits.Text = rw.STOPBITS
-        DriveThread.Text = rw.HANDSHAKE
+        Handshake.Text = rw.HANDSHAKE
         BaudRate.Text = rw.BAUDRATE
         ' NumericUpDown throws if the stored value is outside 7..9.
         DataBits.Value = rw.DATABITS
@@ -42,7 +42,7 @@ Public Class frmOptions1
         GroupBox1.Enabled = Not CheckBox1.Checked
     End Sub
 
-    Private Sub btbBaze_Click(sender As System.Object, e As System.EventArgs) Handles btbBaze.Click
+    Private Sub btnBaze_Click(sender As System.Object, e As System.EventArgs) Handles btnBaze.Click
         ' Strips the file name to get the folder, e.g. "C:\db\registrator.mdf" gives "C:\db"; the
         ' match is case-sensitive.
         OpenFileDialog1.InitialDirectory = _rw.BAZA_PATH.Replace("\registrator.mdf", "")

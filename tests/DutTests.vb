@@ -136,10 +136,10 @@ Public Class DutTests
     Public Sub TwoAnalogOutputsAreOfferedAfterADeviceWithOne()
         Dim link As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
         Using rig As New Rig("--type 9 --link " & link, configure:=Sub(rw) rw.PORT = link), second As New Simulator("--type 10 --link " & link)
-            Assert.False(rig.Main.ANALOG_DAIPAZON2_RB.Enabled)
+            Assert.False(rig.Main.ANALOG_DIAPAZON2_RB.Enabled)
             rig.Click("btnConnectUSB_Click")
             rig.Host.WaitFor(Function() rig.Main.lblDevice.Text.Contains("Ta10w") AndAlso rig.Main.ToolStrip1.Enabled, 60, "second device read")
-            Assert.True(rig.Main.ANALOG_DAIPAZON2_RB.Enabled)
+            Assert.True(rig.Main.ANALOG_DIAPAZON2_RB.Enabled)
         End Using
         IO.File.Delete(link)
     End Sub
