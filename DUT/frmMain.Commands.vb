@@ -520,7 +520,6 @@ Partial Public Class frmMain
         If MessageBox.Show("Вы уверены что хотите применить заводские настройки?" & vbNewLine & "ВНИМАНИЕ!!!" & vbNewLine & "При записи параметров заводских настроек все текушие параметры устройства будут перезаписаны!", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             ' These are read before DeviceProgram is reset so that SENSORLEN_ZAVOD and ID_ZAVOD
             ' survive Default() and are restored below.
-            Dim sensor_len As Integer = device.DeviceDevice.SENSORLEN(True)
             Dim len_zavod As Integer = device.DeviceDevice.SENSORLEN_ZAVOD
             Dim ID_zavod As Int64 = device.DeviceDevice.ID_ZAVOD
 
